@@ -223,6 +223,18 @@ Module modSELRENO
       End If
       MenuReady()
    End Function
+   ''' <summary>
+   ''' The registration key of a volume serial number: the serial scrambled by four rounds of a
+   ''' multiply, add and rotate, written as two groups of four hex digits.
+   ''' </summary>
+   Public Function CompileKey(ByVal lngSerial As Integer) As String
+      Dim lngKey As Long = CLng(lngSerial) And &HFFFFFFFFL
+      For intRound As Integer = 1 To 4
+         lngKey = (lngKey * 40503L + 2654435769L) And &HFFFFFFFFL
+         lngKey = ((lngKey << 7) Or (lngKey >> 25)) And &HFFFFFFFFL
+      Next
+      CompileKey = Hex(lngKey >> 16).PadLeft(4, "0") & "-" & Hex(lngKey And &HFFFFL).PadLeft(4, "0")
+   End Function
 
    ''' <summary>
    ''' Resets the status strip and progress bar; most loaders here end by calling it.
