@@ -15,4 +15,41 @@ Public Class StartTests
         Assert.Equal("Chem 3", Scalar("SELECT Name FROM ParamFC_Chem WHERE GroupID = 1 AND ChemID = 3"))
     End Sub
 
+    <Fact>
+    Public Sub WrongStoredKeyIsRefused()
+        Dim lngSerial, lngAgain As Integer
+        WELLANIX.My.MySettings.Default.StoredKey = "not a key"
+        Assert.False(CheckKey(lngSerial))
+        CheckKey(lngAgain)
+        Assert.Equal(lngSerial, lngAgain)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateTakesVersion8ToVersion9()
+        Fresh()
+        For Each strColumn In {"VOC_PurgeSecs", "VOC_SteamPID_Gain", "VOC_SteamPID_IntegrationTime", "VOC_SteamPID_DerivativeTime",
+                               "VOC_SteamPID_FilterTime", "VOC_CondenserPSI_Threshold"}
+            Scalar("ALTER TABLE ParamFC DROP COLUMN " & strColumn)
+        Next
+        Scalar("UPDATE Version SET DB_Version = 8")
+        Using m As New Modal(Modal.Click("Yes"))
+            UpdateDB()
+            Assert.Equal({"Database Update: Database Not Current, Update Database?"}, m.Seen)
+        End Using
+        Assert.Equal(9L, Scalar("SELECT max(DB_Version) FROM Version"))
+        Assert.Equal(0.0, Scalar("SELECT VOC_CondenserPSI_Threshold FROM ParamFC WHERE GroupID = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub InputNameGivesTheTextOnOkAndNothingOnCancel()
+        Dim frmName = WELLANIX.My.MyProject.Forms.frmInputName
+        Using New Modal(Modal.Type("Dryers"), Modal.Click("Cancel"))
+            frmName.ShowDialog()
+            Assert.Equal("Dryers", frmName.strName)
+            frmName.txtName.Text = "Washers"
+            frmName.ShowDialog()
+            Assert.Equal("", frmName.strName)
+        End Using
+    End Sub
+
 End Class
