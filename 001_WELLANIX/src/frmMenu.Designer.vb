@@ -203,7 +203,7 @@ Partial Class frmMenu
         '
         'frmMenu
         '
-        Me.AutoSize = True
+        Me.AutoSize = False
         Me.BackColor = System.Drawing.SystemColors.ControlDark
         Me.BackgroundImage = My.Resources.Resources.SELRENO_CW
         Me.BackgroundImageLayout = System.Windows.Forms.ImageLayout.Center
