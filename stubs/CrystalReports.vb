@@ -119,6 +119,7 @@ Namespace CrystalDecisions.Windows.Forms
         Private Sub AddGrid(dt As DataTable)
             pnlView.Controls.Add(New Label With {.Text = dt.TableName, .AutoSize = True})
             pnlView.Controls.Add(New DataGridView With {.DataSource = dt, .ReadOnly = True, .AllowUserToAddRows = False,
+                                                        .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells,
                                                         .Width = Math.Max(200, pnlView.ClientSize.Width - 25), .Height = 150})
         End Sub
     End Class

@@ -1,6 +1,6 @@
 ' Stand-in for the Microsoft Report Viewer control (Microsoft.Reporting.WinForms), which is not served
 ' here. A plain stand-in for the report renderer: RefreshReport loads the named report definition
-' embedded in the program and shows each data source's rows in a read-only grid.
+' embedded in the program and shows the rows of each data set it names in a read-only grid.
 
 Namespace Microsoft.Reporting.WinForms
 
@@ -30,26 +30,42 @@ Namespace Microsoft.Reporting.WinForms
             Controls.Add(pnlView)
         End Sub
 
+        ''' <summary>Loads the report definition embedded in the program and shows the rows of each data set it
+        ''' names, from the data source of that name.</summary>
         Public Sub RefreshReport()
             pnlView.Controls.Clear()
             Dim strResource As String = LocalReport.ReportEmbeddedResource
-            Dim asm = If(System.Reflection.Assembly.GetEntryAssembly(), System.Reflection.Assembly.GetCallingAssembly())
             Dim rdl As System.IO.Stream = Nothing
-            For Each candidate In New System.Reflection.Assembly() {System.Reflection.Assembly.GetCallingAssembly(), asm}
-                If rdl Is Nothing AndAlso strResource IsNot Nothing Then rdl = candidate.GetManifestResourceStream(strResource)
+            Dim frm As Form = FindForm()
+            For Each candidate In {If(frm Is Nothing, Nothing, frm.GetType().Assembly), System.Reflection.Assembly.GetEntryAssembly()}
+                If rdl Is Nothing AndAlso candidate IsNot Nothing AndAlso strResource IsNot Nothing Then rdl = candidate.GetManifestResourceStream(strResource)
             Next
             If rdl Is Nothing Then
-                pnlView.Controls.Add(New Label With {.Text = "Report definition not found: " & strResource, .AutoSize = True})
+                AddLabel("Report definition not found: " & strResource)
                 Return
             End If
             Dim xdoc As New System.Xml.XmlDocument
             xdoc.Load(rdl)
             rdl.Dispose()
-            For Each source In LocalReport.DataSources
-                pnlView.Controls.Add(New Label With {.Text = source.Name, .AutoSize = True})
-                pnlView.Controls.Add(New DataGridView With {.DataSource = source.Value, .ReadOnly = True, .AllowUserToAddRows = False,
-                                                            .Width = Math.Max(200, pnlView.ClientSize.Width - 25), .Height = 150})
+            For Each xnDataSet As System.Xml.XmlElement In xdoc.GetElementsByTagName("DataSet")
+                Dim strName As String = xnDataSet.GetAttribute("Name")
+                Dim source As ReportDataSource = Nothing
+                For Each candidate In LocalReport.DataSources
+                    If candidate.Name = strName Then source = candidate
+                Next
+                If source Is Nothing Then
+                    AddLabel("A data source instance has not been supplied for the data source '" & strName & "'.")
+                Else
+                    AddLabel(strName)
+                    pnlView.Controls.Add(New DataGridView With {.DataSource = source.Value, .ReadOnly = True, .AllowUserToAddRows = False,
+                                                                .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.AllCells,
+                                                                .Width = Math.Max(200, pnlView.ClientSize.Width - 25), .Height = 150})
+                End If
             Next
+        End Sub
+
+        Private Sub AddLabel(strText As String)
+            pnlView.Controls.Add(New Label With {.Text = strText, .AutoSize = True})
         End Sub
     End Class
 

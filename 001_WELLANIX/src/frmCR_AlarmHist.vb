@@ -80,8 +80,8 @@ Public Class frmCR_AlarmHist
 
         ' The end bound carries 23:59:59 so alarms from the whole To day are included.
         strSQL = "SELECT * FROM AlarmHist WHERE (AmsNetID IN(SELECT AmsNetID FROM GroupDT WHERE (DateInit >= '" & _
-            dtpFrom.Value.ToString("M/dd/yyyy") & "' AND DateInit <= '" & _
-            dtpTo.Value.ToString("M/dd/yyyy") & " 23:59:59' AND GroupID = " & _
+            dtpFrom.Value.ToString("yyyy-MM-dd") & "' AND DateInit <= '" & _
+            dtpTo.Value.ToString("yyyy-MM-dd") & " 23:59:59' AND GroupID = " & _
             bytGroupID & "))) ORDER BY DateInit"
         qrAlarmHist.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
         qrAlarmHist.Fill(ds.AlarmHist)

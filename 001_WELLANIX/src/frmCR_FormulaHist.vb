@@ -84,10 +84,10 @@ Public Class frmCR_FormulaHist
         str_SQL_cmd = "SELECT * FROM FormulaHist WHERE(TimeStamp >= @DateFrom AND TimeStamp <= @DateTo AND (AmsNetID IN (SELECT AmsNetID FROM GroupDT WHERE (GroupID = @GroupID))))"
 
         da_FormulaHist.SelectCommand = New SQLiteCommand(str_SQL_cmd, cnSQLite)
-        da_FormulaHist.SelectCommand.Parameters.AddWithValue("@DateFrom", Me.dtpFrom.Value.ToString("M/dd/yyyy"))
+        da_FormulaHist.SelectCommand.Parameters.AddWithValue("@DateFrom", Me.dtpFrom.Value.ToString("yyyy-MM-dd"))
         ' The end date gets 23:59:59 so the whole last day is included. For example, To 3/05/2014
-        ' gives "3/05/2014 23:59:59".
-        da_FormulaHist.SelectCommand.Parameters.AddWithValue("@DateTo", Me.dtpTo.Value.ToString("M/dd/yyyy") & " 23:59:59")
+        ' gives "2014-03-05 23:59:59", as System.Data.SQLite writes DateTime columns.
+        da_FormulaHist.SelectCommand.Parameters.AddWithValue("@DateTo", Me.dtpTo.Value.ToString("yyyy-MM-dd") & " 23:59:59")
         da_FormulaHist.SelectCommand.Parameters.AddWithValue("@GroupID", bytGroupID)
 
         da_FormulaHist.Fill(ds.FormulaHist)
@@ -109,8 +109,8 @@ Public Class frmCR_FormulaHist
             "(SELECT AmsNetID FROM GroupDT WHERE (DateInit >= @DateFrom AND DateInit <= @DateTo AND GroupID = @GroupID))) ORDER BY DateInit"
 
         da_AlarmHist.SelectCommand = New SQLiteCommand(str_SQL_cmd, cnSQLite)
-        da_AlarmHist.SelectCommand.Parameters.AddWithValue("@DateFrom", Me.dtpFrom.Value.ToString("M/dd/yyyy"))
-        da_AlarmHist.SelectCommand.Parameters.AddWithValue("@DateTo", Me.dtpTo.Value.ToString("M/dd/yyyy") & " 23:59:59")
+        da_AlarmHist.SelectCommand.Parameters.AddWithValue("@DateFrom", Me.dtpFrom.Value.ToString("yyyy-MM-dd"))
+        da_AlarmHist.SelectCommand.Parameters.AddWithValue("@DateTo", Me.dtpTo.Value.ToString("yyyy-MM-dd") & " 23:59:59")
         da_AlarmHist.SelectCommand.Parameters.AddWithValue("@GroupID", bytGroupID)
 
         da_AlarmHist.Fill(ds.AlarmHist)

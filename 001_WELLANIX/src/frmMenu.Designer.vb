@@ -29,6 +29,8 @@ Partial Class frmMenu
         Me.FormulaParametersToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmReports = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuPrintFormula = New System.Windows.Forms.ToolStripMenuItem()
+        Me.FormulaHistoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.AlarmHistoryToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmUtilities = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuTransferUtil = New System.Windows.Forms.ToolStripMenuItem()
         Me.ImportExportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
@@ -88,7 +90,7 @@ Partial Class frmMenu
         '
         'tsmReports
         '
-        Me.tsmReports.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPrintFormula})
+        Me.tsmReports.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuPrintFormula, Me.FormulaHistoryToolStripMenuItem, Me.AlarmHistoryToolStripMenuItem})
         Me.tsmReports.Name = "tsmReports"
         Me.tsmReports.Size = New System.Drawing.Size(59, 20)
         Me.tsmReports.Text = "Reports"
@@ -99,6 +101,18 @@ Partial Class frmMenu
         Me.mnuPrintFormula.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
         Me.mnuPrintFormula.Size = New System.Drawing.Size(187, 22)
         Me.mnuPrintFormula.Text = "&Print Formula"
+        '
+        'FormulaHistoryToolStripMenuItem
+        '
+        Me.FormulaHistoryToolStripMenuItem.Name = "FormulaHistoryToolStripMenuItem"
+        Me.FormulaHistoryToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
+        Me.FormulaHistoryToolStripMenuItem.Text = "&Formula History"
+        '
+        'AlarmHistoryToolStripMenuItem
+        '
+        Me.AlarmHistoryToolStripMenuItem.Name = "AlarmHistoryToolStripMenuItem"
+        Me.AlarmHistoryToolStripMenuItem.Size = New System.Drawing.Size(187, 22)
+        Me.AlarmHistoryToolStripMenuItem.Text = "&Alarm History"
         '
         'tsmUtilities
         '
@@ -242,6 +256,8 @@ Partial Class frmMenu
     Public WithEvents mnuManageFormulas As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmReports As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuPrintFormula As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FormulaHistoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents AlarmHistoryToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ProcesssToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ImportExportToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents FormulaParametersToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -178,12 +178,22 @@ Friend Class frmMenu
         frmPreferences.Dispose()
     End Sub
 
-    Private Sub FormulaHistoryToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub FormulaHistoryToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FormulaHistoryToolStripMenuItem.Click
         If GetSiteID(bytSiteID, "Open Formula History Report Fault", False) = True Then
             If GetGroupID(bytSiteID, bytGroupID, "Formula History Report Fault", False) = True Then
                 frmCR_FormulaHist.bytSiteID = bytSiteID
                 frmCR_FormulaHist.bytGroupID = bytGroupID
                 frmCR_FormulaHist.ShowDialog()
+            End If
+        End If
+    End Sub
+
+    Private Sub AlarmHistoryToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles AlarmHistoryToolStripMenuItem.Click
+        If GetSiteID(bytSiteID, "Open Alarm History Report Fault", False) = True Then
+            If GetGroupID(bytSiteID, bytGroupID, "Alarm History Report Fault", False) = True Then
+                frmCR_AlarmHist.bytSiteID = bytSiteID
+                frmCR_AlarmHist.bytGroupID = bytGroupID
+                frmCR_AlarmHist.ShowDialog()
             End If
         End If
     End Sub
