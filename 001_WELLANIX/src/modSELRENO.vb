@@ -1032,7 +1032,7 @@ End Function
       Dim bytIndex As Int16
       For bytIndex = 1 To 255
          If arr1(bytIndex).eInst <> arr2(bytIndex).eInst Or arr1(bytIndex).intParam1 <> arr2(bytIndex).intParam1 _
-            Or arr1(bytIndex).intParam2 <> arr2(bytIndex).intParam2 Then
+            Or arr1(bytIndex).intParam2 <> arr2(bytIndex).intParam2 Or arr1(bytIndex).intParam3 <> arr2(bytIndex).intParam3 Then
             Return True
          End If
       Next
