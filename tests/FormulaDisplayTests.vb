@@ -102,14 +102,14 @@ Public Class FormulaDisplayTests
         Dim frm = Open(EnumEditOptions.EO_Processes)
         Assert.Equal("Process 2 - Whites", frm.Text)
         Using New Modal(AddressOf ChooseChemicals)
-            frm.lstFormula.SelectedIndex = 1
+            frm.lstFormula.SelectedIndex = 6            'line 5, the end line
             frm.cmdChem.PerformClick()
-            frm.lstFormula.SelectedIndex = 4            'line 4, the zone waters after the two chemicals
+            frm.lstFormula.SelectedIndex = 7            'line 6, the second chemical, just before the end line
             frm.cmdDelete.PerformClick()
             frm.cmdSave.PerformClick()
         End Using
         frm.Dispose()
-        Assert.Equal("1:10,0,2,50 2:10,1,5,25 3:7,100,120,140 4:5,300,0,0 5:12,1,0,0 6:1,0,0,0", Lines("Process"))
+        Assert.Equal("1:7,100,120,140 2:8,1,2,0 3:5,300,0,0 4:12,1,0,0 5:10,0,2,50 6:1,0,0,0", Lines("Process"))
         Assert.Equal(2L, Scalar("SELECT count(*) FROM ProcessSteps WHERE GroupID = 1 AND Process = 2"))
         Assert.Equal(0L, Scalar("SELECT count(*) FROM Formula"))
     End Sub

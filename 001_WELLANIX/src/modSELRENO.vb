@@ -554,6 +554,7 @@ End Function
                Formula(Loop1).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_EOF
                Formula(Loop1).intParam1 = 0
                Formula(Loop1).intParam2 = 0
+               Formula(Loop1).intParam3 = 0
                Exit For
             Else
                If Loop1 <= 255 - nFinal Then
