@@ -554,6 +554,7 @@ End Function
                Formula(Loop1).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_EOF
                Formula(Loop1).intParam1 = 0
                Formula(Loop1).intParam2 = 0
+               Formula(Loop1).intParam3 = 0
                Exit For
             Else
                If Loop1 <= 255 - nFinal Then
@@ -1032,7 +1033,7 @@ End Function
       Dim bytIndex As Int16
       For bytIndex = 1 To 255
          If arr1(bytIndex).eInst <> arr2(bytIndex).eInst Or arr1(bytIndex).intParam1 <> arr2(bytIndex).intParam1 _
-            Or arr1(bytIndex).intParam2 <> arr2(bytIndex).intParam2 Then
+            Or arr1(bytIndex).intParam2 <> arr2(bytIndex).intParam2 Or arr1(bytIndex).intParam3 <> arr2(bytIndex).intParam3 Then
             Return True
          End If
       Next
