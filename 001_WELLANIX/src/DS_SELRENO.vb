@@ -38,7 +38,8 @@ Public Class DS_SELRENO
             End Get
         End Property
 
-        Protected Overrides Sub OnTableNewRow(e As DataTableNewRowEventArgs)
+        ' A handler, not an override of OnTableNewRow: DataTable raises that only when a handler is set.
+        Private Sub NumberNewRow(sender As Object, e As DataTableNewRowEventArgs) Handles Me.TableNewRow
             If bNumbered Then
                 Dim lngMax As Long = 0
                 For Each dr As DataRow In Rows
@@ -47,7 +48,6 @@ Public Class DS_SELRENO
                 Next
                 e.Row(IDColumn) = lngMax + 1
             End If
-            MyBase.OnTableNewRow(e)
         End Sub
     End Class
 

@@ -34,6 +34,7 @@ Partial Class frmMenu
         Me.ImportExportToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.tsmSetups = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuSite = New System.Windows.Forms.ToolStripMenuItem()
+        Me.mnuRegion = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuMachineMngr = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuGroupMngr = New System.Windows.Forms.ToolStripMenuItem()
         Me.mnuPreferences = New System.Windows.Forms.ToolStripMenuItem()
@@ -123,7 +124,7 @@ Partial Class frmMenu
         '
         'tsmSetups
         '
-        Me.tsmSetups.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuSite, Me.mnuMachineMngr, Me.mnuGroupMngr, Me.mnuPreferences})
+        Me.tsmSetups.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuSite, Me.mnuRegion, Me.mnuMachineMngr, Me.mnuGroupMngr, Me.mnuPreferences})
         Me.tsmSetups.Name = "tsmSetups"
         Me.tsmSetups.Size = New System.Drawing.Size(54, 20)
         Me.tsmSetups.Text = "&Setups"
@@ -133,6 +134,12 @@ Partial Class frmMenu
         Me.mnuSite.Name = "mnuSite"
         Me.mnuSite.Size = New System.Drawing.Size(176, 22)
         Me.mnuSite.Text = "&Site"
+        '
+        'mnuRegion
+        '
+        Me.mnuRegion.Name = "mnuRegion"
+        Me.mnuRegion.Size = New System.Drawing.Size(176, 22)
+        Me.mnuRegion.Text = "&Region"
         '
         'mnuMachineMngr
         '
@@ -236,6 +243,7 @@ Partial Class frmMenu
     Friend WithEvents mnuExit As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tsmSetups As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuSite As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuRegion As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuGroupMngr As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuMachineMngr As System.Windows.Forms.ToolStripMenuItem
     Public WithEvents mnuPreferences As System.Windows.Forms.ToolStripMenuItem

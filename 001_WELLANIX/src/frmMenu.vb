@@ -142,7 +142,7 @@ Friend Class frmMenu
         Me.Close()
     End Sub
 
-    Private Sub mnuRegion_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub mnuRegion_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuRegion.Click
         frmRegionMaint.ShowDialog()
     End Sub
 

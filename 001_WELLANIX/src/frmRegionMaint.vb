@@ -28,6 +28,8 @@ Public Class frmRegionMaint
         bsRegionHD.DataSource = ds
         bsRegionHD.DataMember = "RegionHD"
         bnRegionHD.BindingSource = bsRegionHD
+        ' Mono's BindingSource.AddNew leaves the position where it was; this moves it to the new row.
+        AddHandler bsRegionHD.ListChanged, Sub(o, ev) If ev.ListChangedType = System.ComponentModel.ListChangedType.ItemAdded Then bsRegionHD.Position = ev.NewIndex
         txtName.DataBindings.Clear()
         txtName.DataBindings.Add("Text", bsRegionHD, "Name")
     End Sub

@@ -369,7 +369,7 @@ Partial Module modSELRENO_CW
                     ' On VOC machines drain 1 is always marked installed and drain 2 never is.
                     drFC.Item("Installed") = (i = 1)
                 Else
-                    drFC.Item("Installed") = ParamFC.FillParam(i).Installed
+                    drFC.Item("Installed") = ParamFC.DrainParam(i).Installed
                 End If
 
                 dtFunc.Rows.Add(drFC)
