@@ -46,16 +46,186 @@ Public Class SetupTests
     <Fact>
     Public Sub RegionAddStoresTheNewRegion()
         Fresh()
-        Using frm As New frmRegionMaint
-            frm.Show()
-            frm.BindingNavigatorAddNewItem.PerformClick()
-            frm.txtName.Focus()
-            frm.txtName.Text = "North"
-            frm.cmdOK.Focus()
-            frm.cmdOK.PerformClick()
+        ' Opened as the menu opens it.
+        Using New Modal(Sub(f)
+                            Dim frm = DirectCast(f, frmRegionMaint)
+                            frm.BindingNavigatorAddNewItem.PerformClick()
+                            frm.txtName.Focus()
+                            frm.txtName.Text = "North"
+                            frm.cmdOK.Focus()
+                            frm.cmdOK.PerformClick()
+                        End Sub)
+            WELLANIX.My.MyProject.Forms.frmMenu.mnuRegion.PerformClick()
         End Using
         Assert.Equal("North", Scalar("SELECT Name FROM RegionHD WHERE ID = 2"))
         Assert.Equal("", Scalar("SELECT Name FROM RegionHD WHERE ID = 1"))
+    End Sub
+
+    <Fact>
+    Public Sub MachinesAddRenameDeleteStoredOnOK()
+        Fresh()
+        Using New Modal(Modal.Type("10.0.0.1.1.1"), Modal.Type("Washer A"), Modal.Type("10.0.0.2.1.1"), Modal.Type("Washer B"),
+                        Modal.Type("Washer C"))
+            Using frm As New frmMachineMngr With {.bytSiteID = 1}
+                frm.Show()
+                frm.cmdAdd.PerformClick()
+                frm.cmdAdd.PerformClick()
+                Assert.Equal(2, frm.lvwMachines.Items.Count)
+                frm.lvwMachines.Items("10.0.0.1.1.1").Focused = True
+                frm.cmdRename.PerformClick()
+                frm.lvwMachines.Items("10.0.0.2.1.1").Focused = True
+                frm.cmdDelete.PerformClick()
+                Assert.Equal("Washer C", frm.lvwMachines.Items.Cast(Of ListViewItem).Single().SubItems(2).Text)
+                frm.cmdOK.PerformClick()
+            End Using
+        End Using
+        Assert.Equal("10.0.0.1.1.1 0 1 Washer C", Scalar("SELECT group_concat(AmsNetID || ' ' || NetID || ' ' || SiteID || ' ' || Name) FROM Machine"))
+    End Sub
+
+    <Fact>
+    Public Sub GroupsNewRenameDeleteWithMembersAndDefaultParametersOnOK()
+        Fresh()
+        For Each strMachine In {"10.0.0.1.1.1", "10.0.0.2.1.1"}
+            Scalar("INSERT INTO Machine (AmsNetID, SiteID, NetID, NAME) VALUES ('" & strMachine & "', 1, 0, 'M " & strMachine & "')")
+        Next
+        Dim pick = Function(strAmsNetID As String) Sub(f As Form)
+                                                        DirectCast(f, frmMachineSelect).lvwMachines.Items(strAmsNetID).Focused = True
+                                                        DirectCast(f, frmMachineSelect).cmdOK.PerformClick()
+                                                    End Sub
+        Using m As New Modal(Modal.Type("Dryers"), pick("10.0.0.1.1.1"), pick("10.0.0.2.1.1"), Modal.Type("Big Dryers"), Modal.Click("Yes"))
+            Using frm As New frmGroupMngr With {.bytSiteID = 1}
+                frm.Show()
+                frm.cmdNewGroup.PerformClick()
+                Assert.Equal(CByte(2), frm.cboGroup.SelectedValue)
+                frm.cmdAddMachine.PerformClick()
+                frm.cmdAddMachine.PerformClick()
+                frm.cboMachineType.SelectedIndex = 2
+                frm.lvwMachines.Items("10.0.0.1.1.1").Focused = True
+                frm.cmdRemoveMachine.PerformClick()
+                frm.cmdRenameGroup.PerformClick()
+                frm.cboGroup.SelectedValue = CByte(1)
+                frm.cmdDeleteGroup.PerformClick()
+                frm.cmdOK.PerformClick()
+            End Using
+            Assert.Equal(5, m.Seen.Count)
+        End Using
+        Assert.Equal("2 1 Big Dryers 2", Scalar("SELECT group_concat(ID || ' ' || SiteID || ' ' || Name || ' ' || MachineType) FROM GroupHD"))
+        Assert.Equal("2 10.0.0.2.1.1", Scalar("SELECT group_concat(GroupID || ' ' || AmsNetID) FROM GroupDT"))
+        Assert.Equal(1L, Scalar("SELECT count(*) FROM ParamFC WHERE GroupID = 2"))
+        Assert.Equal("Chem 3", Scalar("SELECT Name FROM ParamFC_Chem WHERE GroupID = 2 AND ChemID = 3"))
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesSavesDriveNetIDSiteGroupAndMachine()
+        Fresh()
+        Scalar("INSERT INTO GroupHD (ID, SiteID, Name, Metric, MachineType) VALUES (2, 1, 'Dryers', 0, 0)")
+        Scalar("INSERT INTO Machine (AmsNetID, SiteID, NetID, NAME) VALUES ('10.0.0.1.1.1', 1, 3, 'Washer A')")
+        Scalar("INSERT INTO GroupDT (ID, GroupID, AmsNetID) VALUES (1, 2, '10.0.0.1.1.1')")
+        With WELLANIX.My.MySettings.Default
+            .NetID = 7 : .USB_Drive = "" : .SelectedMachine = ""
+            Using m As New Modal(Modal.Click("No"), Modal.Click("No"))
+                Using frm As New frmPreferences
+                    frm.Show()
+                    Assert.Equal("7", frm.txtNetID.Text)
+                    frm.txtNetID.Focus()
+                    frm.txtNetID.Text = "x1"
+                    frm.cboGroup.Focus()
+                    Assert.Equal("0", frm.txtNetID.Text)
+                    frm.cboGroup.SelectedValue = CByte(2)
+                    frm.cboMachine.SelectedValue = "10.0.0.1.1.1"
+                    frm.tbDB_Loc.Focus()
+                    frm.tbDB_Loc.Text = "/elsewhere/other.sqlite3"
+                    frm.cmdOK.Focus()
+                    frm.cmdOK.PerformClick()
+                End Using
+                Assert.NotEmpty(m.Seen)
+                Assert.All(m.Seen, Sub(strBox) Assert.Equal("Change Database: This will close the application. Continue?", strBox))
+            End Using
+            .Reload()
+            Assert.Equal(Directory.GetLogicalDrives()(0), .USB_Drive)
+            Assert.Equal(CByte(0), .NetID)
+            Assert.Equal(CByte(1), .SelectedSite)
+            Assert.Equal(CByte(2), .SelectedGroup)
+            Assert.Equal("10.0.0.1.1.1", .SelectedMachine)
+            Assert.EndsWith("WELLANIX.sqlite3", .DB_Loc)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub FormulaParametersSavedAndReadBackDrainsIncluded()
+        Fresh()
+        WELLANIX.My.MySettings.Default.SelectedGroup = 1
+        Using frm As New frmParam With {.bytSiteID = 1}
+            frm.Show()
+            frm.tbFillWD.Focus()
+            frm.tbFillWD.Text = "45"
+            frm.TabCntrl_Param.SelectedTab = frm.TabPageChem
+            frm.tbChemName3.Focus()
+            frm.tbChemName3.Text = "Soap"
+            frm.cbChem3.Checked = True
+            frm.cbTW_Installed.Checked = True
+            frm.cbDrain2.Checked = True
+            frm.cmdOK.Focus()
+            frm.cmdOK.PerformClick()
+        End Using
+        Dim stParam As ST_ParamFC = GetParamFC_DB(1)
+        Assert.Equal("Soap", stParam.ChemParam(3).Name)
+        Assert.True(stParam.ChemParam(3).Installed)
+        Assert.Equal(45000, CInt(stParam.FillWatchDog))
+        Assert.True(stParam.FillParam(1).Installed)
+        Assert.False(stParam.DrainParam(1).Installed)
+        Assert.True(stParam.DrainParam(2).Installed)
+    End Sub
+
+    <Fact>
+    Public Sub SiteAndGroupFallBackToExistingOnesAndSiteWithoutGroupFails()
+        Fresh()
+        Dim bytSiteID, bytGroupID As Byte
+        WELLANIX.My.MySettings.Default.SelectedSite = 9
+        WELLANIX.My.MySettings.Default.SelectedGroup = 9
+        Assert.True(GetSiteID(bytSiteID, "", True))
+        Assert.Equal(CByte(1), bytSiteID)
+        Assert.True(GetGroupID(bytSiteID, bytGroupID, "", True))
+        Assert.Equal(CByte(1), bytGroupID)
+        Assert.Equal(CByte(1), WELLANIX.My.MySettings.Default.SelectedGroup)
+
+        Scalar("INSERT INTO SiteInfo (ID, RegionID, Name, Address1, Address2, City, State, ZipCode, ZipExt) VALUES (2, 1, 'Empty', '', '', '', '', '', '')")
+        bytSiteID = 2 : bytGroupID = 9
+        Assert.False(VerifyGroupID(bytSiteID, bytGroupID))
+        Assert.Equal(CByte(0), bytGroupID)
+        WELLANIX.My.MySettings.Default.SelectedGroup = 9
+        Using m As New Modal()
+            Assert.False(GetGroupID(bytSiteID, bytGroupID, "Title", False))
+            Assert.Equal({"Title: Group ID Not Valid," & Chr(13) & "Set Current Group in Setups>Preferences"}, m.Seen)
+        End Using
+    End Sub
+
+    <Theory>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Time), "1:75", True, 215UI, "02:15")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Time), "5:300", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Temp), "120", True, 120UI, "120")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Temp), "12.5", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Level), "12.3", True, 123UI, "12.3")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Level), "12.34", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Vol), "125", True, 125UI, "125")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Vol), "1.25", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Numeric), "42", True, 42UI, "42")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Numeric), "", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_10ths), "0.5", True, 5UI, "0.5")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_10ths), "1.55", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_100ths), "1.5", True, 150UI, "1.50")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_100ths), "1.555", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_ms_as_whole_sec), "2.7", True, 2000UI, "2")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_ms_as_whole_sec), "2s", False, 0UI, "")>
+    Public Sub InputIsCheckedStoredAndDisplayedByType(intType As Integer, strInput As String, bValid As Boolean,
+                                                      uiStored As UInteger, strShown As String)
+        Dim eType As modFormat.E_InputTypes = CType(intType, modFormat.E_InputTypes)
+        Assert.Equal(bValid, modFormat.F_InputValid(eType, strInput))
+        If bValid Then
+            Assert.Equal(uiStored, modFormat.Format_For_Storage(strInput, eType))
+            Assert.Equal(strShown, modFormat.Format_For_Display(uiStored, eType))
+            Assert.Equal(uiStored, modFormat.Format_For_Storage(strShown, eType))
+        End If
     End Sub
 
 End Class
