@@ -92,7 +92,7 @@ Public Class SetupTests
                                                         DirectCast(f, frmMachineSelect).lvwMachines.Items(strAmsNetID).Focused = True
                                                         DirectCast(f, frmMachineSelect).cmdOK.PerformClick()
                                                     End Sub
-        Using m As New Modal(Modal.Type("Dryers"), pick("10.0.0.1.1.1"), pick("10.0.0.2.1.1"), Modal.Type("Big Dryers"), Modal.Click("Yes"))
+        Using New Modal(Modal.Type("Dryers"), pick("10.0.0.1.1.1"), pick("10.0.0.2.1.1"))
             Using frm As New frmGroupMngr With {.bytSiteID = 1}
                 frm.Show()
                 frm.cmdNewGroup.PerformClick()
@@ -100,6 +100,16 @@ Public Class SetupTests
                 frm.cmdAddMachine.PerformClick()
                 frm.cmdAddMachine.PerformClick()
                 frm.cboMachineType.SelectedIndex = 2
+                frm.cmdOK.PerformClick()
+            End Using
+        End Using
+        Assert.Equal("2 10.0.0.1.1.1,2 10.0.0.2.1.1", Scalar("SELECT group_concat(GroupID || ' ' || AmsNetID) FROM GroupDT"))
+        Assert.Equal(2L, Scalar("SELECT count(*) FROM ParamFC"))
+
+        Using m As New Modal(Modal.Type("Big Dryers"), Modal.Click("Yes"))
+            Using frm As New frmGroupMngr With {.bytSiteID = 1}
+                frm.Show()
+                frm.cboGroup.SelectedValue = CByte(2)
                 frm.lvwMachines.Items("10.0.0.1.1.1").Focused = True
                 frm.cmdRemoveMachine.PerformClick()
                 frm.cmdRenameGroup.PerformClick()
@@ -107,7 +117,7 @@ Public Class SetupTests
                 frm.cmdDeleteGroup.PerformClick()
                 frm.cmdOK.PerformClick()
             End Using
-            Assert.Equal(5, m.Seen.Count)
+            Assert.Equal({"Group Rename: ", "Delete Confirmation: This will delete all formulas" & vbCr & "associated with this group." & vbCr & "Continue?"}, m.Seen)
         End Using
         Assert.Equal("2 1 Big Dryers 2", Scalar("SELECT group_concat(ID || ' ' || SiteID || ' ' || Name || ' ' || MachineType) FROM GroupHD"))
         Assert.Equal("2 10.0.0.2.1.1", Scalar("SELECT group_concat(GroupID || ' ' || AmsNetID) FROM GroupDT"))
