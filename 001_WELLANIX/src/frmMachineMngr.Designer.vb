@@ -72,14 +72,13 @@ Partial Class frmMachineMngr
         Me.cmdSyncUSB.Cursor = System.Windows.Forms.Cursors.Default
         Me.cmdSyncUSB.Font = New System.Drawing.Font("Arial", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.cmdSyncUSB.ForeColor = System.Drawing.SystemColors.ControlText
-        Me.cmdSyncUSB.Location = New System.Drawing.Point(-53, 127)
+        Me.cmdSyncUSB.Location = New System.Drawing.Point(150, 127)
         Me.cmdSyncUSB.Name = "cmdSyncUSB"
         Me.cmdSyncUSB.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.cmdSyncUSB.Size = New System.Drawing.Size(81, 57)
         Me.cmdSyncUSB.TabIndex = 1
         Me.cmdSyncUSB.Text = "USB Sync Machines"
         Me.cmdSyncUSB.UseVisualStyleBackColor = False
-        Me.cmdSyncUSB.Visible = False
         '
         'lvwMachines
         '

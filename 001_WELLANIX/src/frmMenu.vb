@@ -268,6 +268,7 @@ Friend Class frmMenu
     Private Sub mnuTransferUtil_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles mnuTransferUtil.Click
 
         If GetSiteID(bytSiteID, "Opening Transfer Utility", False) = True Then
+            frmTransferUtil.bytSiteID = bytSiteID
             frmTransferUtil.ShowDialog()
         End If
 
@@ -304,12 +305,14 @@ Friend Class frmMenu
 
     Private Sub ImportExportToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ImportExportToolStripMenuItem.Click
         If GetSiteID(bytSiteID, "Opening Import/Export Utility", False) = True Then
+            frmImportExportUtility.bytSiteID = bytSiteID
             frmImportExportUtility.ShowDialog()
         End If
     End Sub
 
     Private Sub FormulaParametersToolStripMenuItem_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles FormulaParametersToolStripMenuItem.Click
         If GetSiteID(bytSiteID, "Opening Formula Parameters", False) = True Then
+            frmParam.bytSiteID = bytSiteID
             frmParam.ShowDialog()
         End If
     End Sub

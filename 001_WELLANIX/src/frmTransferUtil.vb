@@ -147,6 +147,7 @@ Friend Class frmTransferUtil
                         ' F_CopyToMachine takes the full share folder with a trailing backslash,
                         ' while F_CopyFromMachine takes only the AmsNetID and builds the folder
                         ' itself.
+RetryMachine:
                         If F_CopyToMachine("\\" & drMachine("AmsNetID") & "\Ixbemex\") Then
                             intGroupCount += 1
                         Else
@@ -156,6 +157,8 @@ Friend Class frmTransferUtil
                             If intConfAbort = MsgBoxResult.Abort Then
                                 Exit For
                             End If
+                            ' Retry tries the same machine again; Ignore goes on to the next.
+                            If intConfAbort = MsgBoxResult.Retry Then GoTo RetryMachine
                         End If
                     Next
                     If Len(strXferInfo) > 0 Then
