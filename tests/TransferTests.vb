@@ -117,6 +117,8 @@ Public Class TransferTests
         Assert.Equal({"CW_01_F1.bin", "CW_01_FA1.bin", "CW_01_FAP.xml", "CW_01_FC.xml", "CW_01_FCRU.000", "CW_01_FP.xml", "CW_RFAU.000", "CW_RFU.000"},
                      Directory.GetFiles(strShare).Select(Function(s) Path.GetFileName(s)).OrderBy(Function(s) s, StringComparer.Ordinal))
 
+        ' From Control copies the share into Temp again before it loads.
+        Directory.Delete(Path.Combine(strAppDir, "Temp"), True)
         WELLANIX.My.MySettings.Default.SelectedGroup = 2
         seen = Transfer("optXferFromControl", Modal.Click("Yes"))
         Assert.Contains("Transfer Formula Control Parameters from Machine: Loaded Formula Control Parameters from Washer 3", seen)
