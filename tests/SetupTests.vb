@@ -5,6 +5,9 @@ Public Class SetupTests
         Fresh()
         Using frm As New frmSiteManagement
             frm.Show()
+            ' Typed into the first site, then Add new without leaving the box.
+            frm.txtZipCode.Focus()
+            frm.txtZipCode.Text = "12345"
             frm.BindingNavigatorAddNewItem.PerformClick()
             Assert.Equal("New2", frm.txtName.Text)
             frm.txtCity.Focus()
@@ -13,6 +16,7 @@ Public Class SetupTests
             frm.cmdOK.PerformClick()
         End Using
         Assert.Equal("Springfield", Scalar("SELECT City FROM SiteInfo WHERE ID = 2 AND Name = 'New2'"))
+        Assert.Equal("12345", Scalar("SELECT ZipCode FROM SiteInfo WHERE ID = 1"))
 
         Using m As New Modal()
             Using frm As New frmSiteManagement
@@ -44,21 +48,32 @@ Public Class SetupTests
     End Sub
 
     <Fact>
-    Public Sub RegionAddStoresTheNewRegion()
+    Public Sub RegionAddStoresTheNewRegionsAndASecondOpenListsEachOnce()
         Fresh()
-        ' Opened as the menu opens it.
+        WELLANIX.My.MyProject.Forms.frmRegionMaint = Nothing
+        Dim intListed As New List(Of Integer)
+        ' Opened as the menu opens it; a name typed, then Add new without leaving the box.
         Using New Modal(Sub(f)
                             Dim frm = DirectCast(f, frmRegionMaint)
                             frm.BindingNavigatorAddNewItem.PerformClick()
                             frm.txtName.Focus()
                             frm.txtName.Text = "North"
+                            frm.BindingNavigatorAddNewItem.PerformClick()
+                            frm.txtName.Text = "South"
                             frm.cmdOK.Focus()
                             frm.cmdOK.PerformClick()
+                        End Sub,
+                        Sub(f)
+                            intListed.Add(CInt(DirectCast(f, frmRegionMaint).bnRegionHD.BindingSource.Count))
+                            f.Close()
                         End Sub)
+            WELLANIX.My.MyProject.Forms.frmMenu.mnuRegion.PerformClick()
             WELLANIX.My.MyProject.Forms.frmMenu.mnuRegion.PerformClick()
         End Using
         Assert.Equal("North", Scalar("SELECT Name FROM RegionHD WHERE ID = 2"))
+        Assert.Equal("South", Scalar("SELECT Name FROM RegionHD WHERE ID = 3"))
         Assert.Equal("", Scalar("SELECT Name FROM RegionHD WHERE ID = 1"))
+        Assert.Equal({3}, intListed)
     End Sub
 
     <Fact>
@@ -158,6 +173,32 @@ Public Class SetupTests
             Assert.Equal(CByte(2), .SelectedGroup)
             Assert.Equal("10.0.0.1.1.1", .SelectedMachine)
             Assert.EndsWith("WELLANIX.sqlite3", .DB_Loc)
+        End With
+    End Sub
+
+    <Fact>
+    Public Sub PreferencesOpensAndSavesWithAGrouplessSiteFirst()
+        Fresh()
+        Scalar("INSERT INTO SiteInfo (ID, RegionID, Name, Address1, Address2, City, State, ZipCode, ZipExt) VALUES (2, 1, 'Aardvark Wash', '', '', '', '', '', '')")
+        Dim intGroups As New List(Of Integer)
+        With WELLANIX.My.MySettings.Default
+            .SelectedSite = 2 : .SelectedGroup = 1 : .NetID = 0
+            ' Opened as the menu opens it, on the group-less site; then site 1 is picked.
+            Using New Modal(Sub(f)
+                                Dim frm = DirectCast(f, frmPreferences)
+                                intGroups.Add(frm.cboGroup.Items.Count)
+                                frm.cboSite.SelectedValue = CByte(1)
+                                intGroups.Add(frm.cboGroup.Items.Count)
+                                frm.txtNetID.Text = "5"
+                                frm.cmdOK.PerformClick()
+                            End Sub)
+                WELLANIX.My.MyProject.Forms.frmMenu.mnuPreferences.PerformClick()
+            End Using
+            .Reload()
+            Assert.Equal({0, 1}, intGroups)
+            Assert.Equal(CByte(1), .SelectedSite)
+            Assert.Equal(CByte(1), .SelectedGroup)
+            Assert.Equal(CByte(5), .NetID)
         End With
     End Sub
 

@@ -47,7 +47,7 @@ Public Class Modal
     End Function
 
     Private Sub tmrPoll_Tick(sender As Object, e As EventArgs) Handles tmrPoll.Tick
-        For Each frm As Form In Application.OpenForms
+        For Each frm As Form In Application.OpenForms.Cast(Of Form).Reverse()
             If frm.Visible AndAlso frm.Modal Then
                 Dim fldText = frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
                 Seen.Add(frm.Text & ": " & If(fldText Is Nothing, "", CStr(fldText.GetValue(frm))))

@@ -1,7 +1,8 @@
 ''' <summary>
 ''' The program's data set: the tables the screens fill from the SQLite database, the relations that
 ''' chain their bindings (site > groups > group members, machine > group members) and the keys they
-''' look rows up by. Relations carry no constraints, since screens fill child tables alone.
+''' look rows up by and refresh them by on a new fill. Relations carry no constraints, since screens
+''' fill child tables alone.
 ''' </summary>
 Public Class DS_SELRENO
     Inherits DataSet
@@ -66,7 +67,14 @@ Public Class DS_SELRENO
     Public Sub New()
         MyBase.New("DS_SELRENO")
         Tables.AddRange(New DataTable() {SiteInfo, GroupHD, GroupDT, Machine, RegionHD, FormulaHD, FormulaHist, AlarmHist})
-        GroupHD.PrimaryKey = New DataColumn() {GroupHD.IDColumn}
+        ' The keys of the database tables, so that filling a table again refreshes its rows.
+        For Each tbl As SELRENOTable In {SiteInfo, GroupHD, GroupDT, RegionHD}
+            tbl.PrimaryKey = New DataColumn() {tbl.IDColumn}
+        Next
+        Machine.PrimaryKey = New DataColumn() {Machine.Columns("AmsNetID")}
+        FormulaHD.PrimaryKey = New DataColumn() {FormulaHD.Columns("GroupID"), FormulaHD.Columns("Formula")}
+        FormulaHist.PrimaryKey = New DataColumn() {FormulaHist.Columns("AmsNetID"), FormulaHist.Columns("FormulaID"), FormulaHist.Columns("TimeStamp")}
+        AlarmHist.PrimaryKey = New DataColumn() {AlarmHist.Columns("AmsNetID"), AlarmHist.Columns("AH_Code"), AlarmHist.Columns("DateInit")}
         Relations.Add("SiteInfo_GroupHD", SiteInfo.Columns("ID"), GroupHD.Columns("SiteID"), False)
         Relations.Add("GroupHD_GroupDT", GroupHD.Columns("ID"), GroupDT.Columns("GroupID"), False)
         Relations.Add("Machine_GroupDT", Machine.Columns("AmsNetID"), GroupDT.Columns("AmsNetID"), False)

@@ -8,7 +8,7 @@ Friend Class frmPreferences
     Dim ds As New DS_SELRENO
 
     Dim daGroupHD, daSite, daGroupDT, daMachine As New SQLiteDataAdapter
-    Dim bsSite, bsGroup, bsGroupDT As New BindingSource
+    Dim bsSite, bsGroup As New BindingSource
     Dim strMachineID As String = ""
 
     Dim mItem As Object
@@ -73,9 +73,6 @@ Friend Class frmPreferences
         cboGroup.DisplayMember = "Name"
         cboGroup.ValueMember = "ID"
 
-
-        bsGroupDT.DataSource = bsGroup
-        bsGroupDT.DataMember = "GroupHD_GroupDT"
 
         cboDrive.DataSource = System.IO.Directory.GetLogicalDrives()
         ' GetLogicalDrives gives entries like "E:\"; a saved drive not in the list leaves the

@@ -15,6 +15,14 @@ Public Class frmRegionMaint
         Me.Close()
     End Sub
 
+    ' Under Mono a navigator button takes no focus, and moving to another row pulls nothing from the
+    ' box being typed in; validating the boxes first stores what was typed. Runs before the
+    ' navigator's own handler, which is added later.
+    Private Sub NavigatorItem_Click(sender As Object, e As EventArgs) Handles BindingNavigatorMoveFirstItem.Click, BindingNavigatorMovePreviousItem.Click,
+        BindingNavigatorMoveNextItem.Click, BindingNavigatorMoveLastItem.Click, BindingNavigatorAddNewItem.Click
+        ValidateChildren()
+    End Sub
+
     Private Sub frmTerritory_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim SelectCMD As String = "SELECT * From RegionHD"
         daRegionHD.SelectCommand = New SQLiteCommand(SelectCMD, cnSQLite)

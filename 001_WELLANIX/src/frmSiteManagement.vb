@@ -139,7 +139,16 @@ Public Class frmSiteManagement
 
     End Sub
 
+    ' Under Mono a navigator button takes no focus, and moving to another row pulls nothing from the
+    ' box being typed in; validating the boxes first stores what was typed. Runs before the
+    ' navigator's own handler, which is added later.
+    Private Sub NavigatorItem_Click(sender As Object, e As EventArgs) Handles BindingNavigatorMoveFirstItem.Click, BindingNavigatorMovePreviousItem.Click,
+        BindingNavigatorMoveNextItem.Click, BindingNavigatorMoveLastItem.Click
+        ValidateChildren()
+    End Sub
+
     Private Sub BindingNavigatorAddNewItem_Click(sender As Object, e As EventArgs) Handles BindingNavigatorAddNewItem.Click
+        ValidateChildren()
         NewSite()
 
     End Sub
