@@ -206,6 +206,7 @@ Public Class SetupTests
     Public Sub FormulaParametersSavedAndReadBackDrainsIncluded()
         Fresh()
         WELLANIX.My.MySettings.Default.SelectedGroup = 1
+        Dim intLogOut As Integer = GetParamFC_DB(1).LogOut
         Using frm As New frmParam With {.bytSiteID = 1}
             frm.Show()
             frm.tbFillWD.Focus()
@@ -226,6 +227,8 @@ Public Class SetupTests
         Assert.True(stParam.FillParam(1).Installed)
         Assert.False(stParam.DrainParam(1).Installed)
         Assert.True(stParam.DrainParam(2).Installed)
+        ' The shipped default, untouched on the screen, is kept.
+        Assert.Equal(intLogOut, stParam.LogOut)
     End Sub
 
     <Fact>

@@ -41,6 +41,19 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub ExitCancelledByAWindowKeepsTheConnectionAndExitClosesIt()
+        Fresh()
+        ' The main window's closing, as a formula window's Cancel hands it on (Cancel already set), then as Exit.
+        Dim miClosing = GetType(Form).GetMethod("OnFormClosing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Using frm As New frmMenu
+            miClosing.Invoke(frm, {New FormClosingEventArgs(CloseReason.UserClosing, True)})
+            Assert.Equal(1L, Scalar("SELECT count(*) FROM GroupHD"))
+            miClosing.Invoke(frm, {New FormClosingEventArgs(CloseReason.UserClosing, False)})
+        End Using
+        Assert.Equal(ConnectionState.Closed, cnSQLite.State)
+    End Sub
+
+    <Fact>
     Public Sub InputNameGivesTheTextOnOkAndNothingOnCancel()
         Dim frmName = WELLANIX.My.MyProject.Forms.frmInputName
         Using New Modal(Modal.Type("Dryers"), Modal.Click("Cancel"))

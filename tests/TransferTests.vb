@@ -43,7 +43,7 @@ Public Class TransferTests
 
     ''' <summary>Group 1 gets a formula, a process with step names, and parameters off the defaults.</summary>
     Private Shared Sub SeedGroupOne()
-        Exec("INSERT INTO FormulaHD VALUES (1, 1, 'Towels', 120, 3, 'soft', '2020-05-06 07:08:09', 1.5, 2.25, 0.5)")
+        Exec("INSERT INTO FormulaHD VALUES (1, 1, 'Towels', 120, 3, 'Hot & Cold', '2020-05-06 07:08:09', 1.5, 2.25, 0.5)")
         Exec("INSERT INTO Formula VALUES (1, 1, 1, 3, 0, 0, 0), (1, 1, 2, 5, 600, 0, 0), (1, 1, 3, 1, 0, 0, 0)")
         Exec("INSERT INTO FormulaSteps VALUES (1, 1, 1, 'Wash'), (1, 1, 2, 'Rinse')")
         Exec("INSERT INTO ProcessHD VALUES (1, 4, 'Sheets', 80, 0, '', '2021-01-02 03:04:05', 1, 1, 1)")
@@ -226,7 +226,17 @@ Public Class TransferTests
         Dim frm = WELLANIX.My.MyProject.Forms.frmMachineMngr
         frm.bytSiteID = 1
         frm.Show()
-        frm.cmdSyncUSB.PerformClick()
+        ' Refused with Net ID 0, then run again once a Net ID is set.
+        WELLANIX.My.MySettings.Default.NetID = 0
+        Using m As New Modal()
+            frm.cmdSyncUSB.PerformClick()
+            Assert.Equal({": Net ID Not Valid," & vbCr & "Set Net ID in Setups>Preferences"}, m.Seen)
+        End Using
+        WELLANIX.My.MySettings.Default.NetID = 2
+        Using m As New Modal()
+            frm.cmdSyncUSB.PerformClick()
+            Assert.Empty(m.Seen)
+        End Using
         frm.cmdOK.PerformClick()
 
         Assert.Equal("10.1.1.5.1.1,1,Old Washer 10.1.1.6.1.1,4,Machine 4 192.9.200.155.1.1,2,Wash Mngr. (PC)",

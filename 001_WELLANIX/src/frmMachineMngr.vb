@@ -178,6 +178,7 @@ Friend Class frmMachineMngr
             FileClose()
             ShowMachines()
         Else
+            FileClose()
             strMsg = "Net ID Not Valid," & Chr(13) & "Set Net ID in Setups>Preferences"
             MsgBox(strMsg, MsgBoxStyle.Critical, strMsgTitle)
             Exit Sub

@@ -125,6 +125,9 @@ Friend Class frmMenu
     End Sub
 
     Private Sub frmMenu_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        ' A window that cancels its own close (Cancel on "Save changes?") cancels this one, and the
+        ' program stays open on the same connection.
+        If e.Cancel Then Exit Sub
         Try
             ' Errors on close are ignored so they can never block the form from closing.
             cnSQLite.Close()
@@ -224,6 +227,8 @@ Friend Class frmMenu
                     frmDisplay.bytSiteID = Me.bytSiteID
                     frmDisplay.bytID = bytID
                     frmDisplay.eEO = EnumEditOptions.EO_Formulas
+                    ' The status strip hidden above comes back when this window closes.
+                    AddHandler frmDisplay.FormClosed, AddressOf UnHideSGM
 
                     ' Disposed after bytID is read so the next open starts with a fresh selection
                     ' form.

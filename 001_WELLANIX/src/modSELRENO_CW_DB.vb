@@ -486,7 +486,7 @@ Partial Module modSELRENO_CW
 
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "</Group>", Chr(0))
 
-                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Notes"" DataType=""STRING"" Value=""" & Formulas(bytFormulaID).Notes & """ />", Chr(0))
+                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Notes"" DataType=""STRING"" Value=""" & System.Web.HttpUtility.HtmlEncode(Formulas(bytFormulaID).Notes) & """ />", Chr(0))
 
 
                     ' This is the number of seconds since 1970-01-01 00:00, taken from the stored
