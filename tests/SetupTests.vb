@@ -206,9 +206,14 @@ Public Class SetupTests
     Public Sub FormulaParametersSavedAndReadBackDrainsIncluded()
         Fresh()
         WELLANIX.My.MySettings.Default.SelectedGroup = 1
-        Dim intLogOut As Integer = GetParamFC_DB(1).LogOut
+        Dim stShipped As ST_ParamFC = GetParamFC_DB(1)
         Using frm As New frmParam With {.bytSiteID = 1}
             frm.Show()
+            ' Values out of their range are refused like text that is not a number.
+            frm.tbMaxMaintFills.Focus()
+            frm.tbMaxMaintFills.Text = "-1"
+            frm.tbThirdWaterOverride.Focus()
+            frm.tbThirdWaterOverride.Text = "-5"
             frm.tbFillWD.Focus()
             frm.tbFillWD.Text = "45"
             frm.TabCntrl_Param.SelectedTab = frm.TabPageChem
@@ -227,8 +232,10 @@ Public Class SetupTests
         Assert.True(stParam.FillParam(1).Installed)
         Assert.False(stParam.DrainParam(1).Installed)
         Assert.True(stParam.DrainParam(2).Installed)
-        ' The shipped default, untouched on the screen, is kept.
-        Assert.Equal(intLogOut, stParam.LogOut)
+        ' The shipped defaults, untouched on the screen or refused, are kept.
+        Assert.Equal(stShipped.LogOut, stParam.LogOut)
+        Assert.Equal(stShipped.MaxMaintFills, stParam.MaxMaintFills)
+        Assert.Equal(stShipped.ThirdWaterOverrideSec, stParam.ThirdWaterOverrideSec)
     End Sub
 
     <Fact>
@@ -261,16 +268,25 @@ Public Class SetupTests
     <InlineData(CInt(modFormat.E_InputTypes.IT_Temp), "12.5", False, 0UI, "")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_Level), "12.3", True, 123UI, "12.3")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_Level), "12.34", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Level), "12.", True, 120UI, "12.0")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Level), "-5", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_Level), "4000", False, 0UI, "")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_Vol), "125", True, 125UI, "125")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_Vol), "1.25", False, 0UI, "")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_Numeric), "42", True, 42UI, "42")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_Numeric), "", False, 0UI, "")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_10ths), "0.5", True, 5UI, "0.5")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_10ths), "1.55", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_10ths), "1.", True, 10UI, "1.0")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_10ths), "-1", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_10ths), "4000", False, 0UI, "")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_100ths), "1.5", True, 150UI, "1.50")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_100ths), "1.555", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_100ths), "-1.5", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_100ths), "400", False, 0UI, "")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_ms_as_whole_sec), "2.7", True, 2000UI, "2")>
     <InlineData(CInt(modFormat.E_InputTypes.IT_ms_as_whole_sec), "2s", False, 0UI, "")>
+    <InlineData(CInt(modFormat.E_InputTypes.IT_ms_as_whole_sec), "-2", False, 0UI, "")>
     Public Sub InputIsCheckedStoredAndDisplayedByType(intType As Integer, strInput As String, bValid As Boolean,
                                                       uiStored As UInteger, strShown As String)
         Dim eType As modFormat.E_InputTypes = CType(intType, modFormat.E_InputTypes)

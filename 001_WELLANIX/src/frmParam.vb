@@ -387,16 +387,16 @@ Public Class frmParam
     End Sub
 
     Private Sub tbMaxMaintFills_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbMaxMaintFills.Validating
-        If (IsNumeric(tbMaxMaintFills.Text) = True) Then
+        If (IsNumeric(tbMaxMaintFills.Text) = True) AndAlso CInt(tbMaxMaintFills.Text) >= 0 AndAlso CInt(tbMaxMaintFills.Text) <= UInt16.MaxValue Then
             ' CInt rounds half to even, so 2.5 becomes 2 and 3.5 becomes 4. A result below 0 or
-            ' above 65535 throws OverflowException on the UInt16 conversion.
+            ' above 65535 does not fit the UInt16 and is refused like text that is not numeric.
             ParamFC.MaxMaintFills = CType(CInt(tbMaxMaintFills.Text), UInt16)
         End If
         tbMaxMaintFills.Text = CStr(ParamFC.MaxMaintFills)
     End Sub
 
     Private Sub tbMaxMaintSteams_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbMaxMaintSteams.Validating
-        If (IsNumeric(tbMaxMaintSteams.Text) = True) Then
+        If (IsNumeric(tbMaxMaintSteams.Text) = True) AndAlso CInt(tbMaxMaintSteams.Text) >= 0 AndAlso CInt(tbMaxMaintSteams.Text) <= UInt16.MaxValue Then
             ParamFC.MaxMaintSteams = CType(CInt(tbMaxMaintSteams.Text), UInt16)
         End If
         tbMaxMaintSteams.Text = CStr(ParamFC.MaxMaintSteams)
@@ -410,7 +410,7 @@ Public Class frmParam
     End Sub
 
     Private Sub tbLevelSamples_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbLevelSamples.Validating
-        If (IsNumeric(tbLevelSamples.Text) = True) Then
+        If (IsNumeric(tbLevelSamples.Text) = True) AndAlso CInt(tbLevelSamples.Text) >= 0 AndAlso CInt(tbLevelSamples.Text) <= UInt16.MaxValue Then
             ' Same UInt16 range and rounding as the maintenance fill count.
             ParamFC.LevelSamples = CType(CInt(tbLevelSamples.Text), UInt16)
         End If
@@ -418,7 +418,7 @@ Public Class frmParam
     End Sub
 
     Private Sub tbMaxCleanWeight_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbMaxCleanWeight.Validating
-        If (IsNumeric(tbMaxCleanWeight.Text) = True) Then
+        If (IsNumeric(tbMaxCleanWeight.Text) = True) AndAlso CInt(tbMaxCleanWeight.Text) >= 0 AndAlso CInt(tbMaxCleanWeight.Text) <= UInt16.MaxValue Then
             ' Same UInt16 range and rounding as the maintenance fill count.
             ParamFC.MaxCleanWeight = CType(CInt(tbMaxCleanWeight.Text), UInt16)
         End If
@@ -426,18 +426,18 @@ Public Class frmParam
     End Sub
 
     Private Sub tbMaxFillLevel_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbMaxFillLevel.Validating
-        If (IsNumeric(tbMaxFillLevel.Text) = True) Then
+        If (IsNumeric(tbMaxFillLevel.Text) = True) AndAlso CInt(tbMaxFillLevel.Text) >= 0 AndAlso CInt(tbMaxFillLevel.Text) <= Byte.MaxValue Then
             ' This must be 0 to 255 after rounding half to even. 254.5 becomes 254, while 255.5
-            ' rounds to 256 and throws OverflowException.
+            ' rounds to 256 and is refused.
             ParamFC.MaxFillLevel = CByte(CDec(tbMaxFillLevel.Text))
         End If
         tbMaxFillLevel.Text = CStr(ParamFC.MaxFillLevel)
     End Sub
 
     Private Sub tbMaxOOB_Retries_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbMaxOOB_Retries.Validating
-        If (IsNumeric(tbMaxOOB_Retries.Text) = True) Then
+        If (IsNumeric(tbMaxOOB_Retries.Text) = True) AndAlso CInt(tbMaxOOB_Retries.Text) >= 0 AndAlso CInt(tbMaxOOB_Retries.Text) <= Byte.MaxValue Then
             ' This must be 0 to 255 after CInt rounding. 255.4 rounds to 255 and is accepted; 256
-            ' throws OverflowException.
+            ' is refused.
             ParamFC.BalAttemptLimit = CByte(CInt(tbMaxOOB_Retries.Text))
         End If
         tbMaxOOB_Retries.Text = CStr(ParamFC.BalAttemptLimit)
@@ -652,16 +652,16 @@ Public Class frmParam
     End Sub
 
     Private Sub tbThirdWaterOverride_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbThirdWaterOverride.Validating
-        If (IsNumeric(tbThirdWaterOverride.Text) = True) Then
+        If (IsNumeric(tbThirdWaterOverride.Text) = True) AndAlso CInt(tbThirdWaterOverride.Text) >= 0 AndAlso CInt(tbThirdWaterOverride.Text) <= UInt16.MaxValue Then
             ' This must be 0 to 65535 after rounding half to even. 10.5 becomes 10, and negative
-            ' text throws OverflowException.
+            ' text is refused.
             ParamFC.ThirdWaterOverrideSec = CUShort(CDec(tbThirdWaterOverride.Text))
         End If
         tbThirdWaterOverride.Text = CStr(ParamFC.ThirdWaterOverrideSec)
     End Sub
 
     Private Sub tbVOC_BasketPurge_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles tbVOC_BasketPurge.Validating
-        If (IsNumeric(tbVOC_BasketPurge.Text) = True) Then
+        If (IsNumeric(tbVOC_BasketPurge.Text) = True) AndAlso CInt(tbVOC_BasketPurge.Text) >= 0 AndAlso CInt(tbVOC_BasketPurge.Text) <= UInt16.MaxValue Then
             ' Same UInt16 range and rounding as the 3rd water override.
             ParamFC.VOC_PurgeSecs = CUShort(CDec(tbVOC_BasketPurge.Text))
         End If

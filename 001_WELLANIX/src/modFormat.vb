@@ -103,9 +103,8 @@ Module modFormat
             ShrtToTwinCAT_TimeSpan = "00:00:00"
         Else
             If intMins > 0 Then
-                ' Minutes of 100 or more come out with three digits, because PadLeft never
-                ' truncates.
-                ShrtToTwinCAT_TimeSpan = "00:" & CStr(intMins).PadLeft(2, "0") & ":"
+                ' Minutes of 60 or more carry into hours: 6530 gives "01:05:30".
+                ShrtToTwinCAT_TimeSpan = CStr(intMins \ 60).PadLeft(2, "0") & ":" & CStr(intMins Mod 60).PadLeft(2, "0") & ":"
             Else
                 ShrtToTwinCAT_TimeSpan = "00:00:"
             End If
@@ -130,9 +129,10 @@ Module modFormat
         If n10ths = 0 And nSecs = 0 Then
             Shrt10thsToTwinCAT_TimeSpan = "00:00:00"
         Else
-            Shrt10thsToTwinCAT_TimeSpan = "00:00:"
+            ' Seconds of 60 or more carry into minutes: 600 gives "00:01:00.0000000".
+            Shrt10thsToTwinCAT_TimeSpan = "00:" & CStr(nSecs \ 60).PadLeft(2, "0") & ":"
             If nSecs > 0 Then
-                Shrt10thsToTwinCAT_TimeSpan = Shrt10thsToTwinCAT_TimeSpan & CStr(nSecs).PadLeft(2, "0") & "."
+                Shrt10thsToTwinCAT_TimeSpan = Shrt10thsToTwinCAT_TimeSpan & CStr(nSecs Mod 60).PadLeft(2, "0") & "."
             Else
                 Shrt10thsToTwinCAT_TimeSpan = Shrt10thsToTwinCAT_TimeSpan & "00."
             End If
@@ -351,8 +351,9 @@ Module modFormat
             Case E_InputTypes.IT_Level
                 decPoint = InStr(wrkStr, ".")
                 If decPoint > 0 Then
-                    ' Only one digit after the point is kept: "12.34" gives 123.
-                    Format_For_Storage = CShort(Mid(wrkStr, 1, decPoint - 1) & Mid(wrkStr, decPoint + 1, 1))
+                    ' Only one digit after the point is kept, and a missing one is 0: "12.34" gives
+                    ' 123 and "12." gives 120.
+                    Format_For_Storage = CShort(Mid(wrkStr, 1, decPoint - 1) & F_PADR(Mid(wrkStr, decPoint + 1, 1), 1, "0"))
                 Else
                     Format_For_Storage = CShort(wrkStr & CStr(0))
                 End If
@@ -361,7 +362,7 @@ Module modFormat
                 If decPoint > 0 Then
                     ' A failed conversion is swallowed here, so the function returns 0.
                     Try
-                        Format_For_Storage = CShort(Mid(wrkStr, 1, decPoint - 1) & Mid(wrkStr, decPoint + 1, 1))
+                        Format_For_Storage = CShort(Mid(wrkStr, 1, decPoint - 1) & F_PADR(Mid(wrkStr, decPoint + 1, 1), 1, "0"))
                     Catch ex As Exception
                     End Try
                 Else
@@ -484,16 +485,16 @@ Module modFormat
                     If IsNumeric(Mid(strInput, i, 1)) Then
                         F_InputValid = True
                     Else
-                        ' A point may have at most one digit after it; a minus sign only in first
-                        ' place.
+                        ' A point may have at most one digit after it. No minus sign: the value is
+                        ' stored unsigned.
                         If Not (Mid(strInput, i, 1) = "." And (Len(strInput) - i) <= 1) Then
-                            If Not (Mid(strInput, i, 1) = "-" And i = 1) Then
-                                F_InputValid = False
-                                Exit For
-                            End If
+                            F_InputValid = False
+                            Exit For
                         End If
                     End If
                 Next
+                ' Format_For_Storage converts through a Short, so 3276.7 is the largest level.
+                If Val(strInput) > 3276.7 Then F_InputValid = False
             Case E_InputTypes.IT_Vol
                 For i = 1 To Len(strInput)
                     If IsNumeric(Mid(strInput, i, 1)) Then
@@ -520,29 +521,28 @@ Module modFormat
                         F_InputValid = True
                     Else
                         If Not (Mid(strInput, i, 1) = "." And (Len(strInput) - i) <= 1) Then
-                            If Not (Mid(strInput, i, 1) = "-" And i = 1) Then
-                                F_InputValid = False
-                                Exit For
-                            End If
+                            F_InputValid = False
+                            Exit For
                         End If
                     End If
                 Next
+                If Val(strInput) > 3276.7 Then F_InputValid = False
             Case E_InputTypes.IT_100ths
                 For i = 1 To Len(strInput)
                     If IsNumeric(Mid(strInput, i, 1)) Then
                         F_InputValid = True
                     Else
                         If Not (Mid(strInput, i, 1) = "." And (Len(strInput) - i) <= 2) Then
-                            If Not (Mid(strInput, i, 1) = "-" And i = 1) Then
-                                F_InputValid = False
-                                Exit For
-                            End If
+                            F_InputValid = False
+                            Exit For
                         End If
                     End If
                 Next
+                If Val(strInput) > 327.67 Then F_InputValid = False
             Case E_InputTypes.IT_ms_as_whole_sec
-                ' The whole string is checked at once, unlike the other types.
-                If IsNumeric(strInput) Then
+                ' The whole string is checked at once, unlike the other types. It is stored
+                ' unsigned, so a negative number is refused.
+                If IsNumeric(strInput) AndAlso CDbl(strInput) >= 0 Then
                     F_InputValid = True
                 Else
                     F_InputValid = False
