@@ -41,6 +41,35 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub UpdateTakesVersion2ToVersion9KeepingSitesAndParameters()
+        Fresh()
+        ' Version 2: no RegionHD, SiteInfo without RegionID, and none of the columns later steps add.
+        For Each strSQL In {"PRAGMA foreign_keys = OFF", "DROP TABLE RegionHD",
+                            "CREATE TABLE SiteInfo_2 (ID TinyInt, Name national character(25) NOT NULL, Address1 national character(30) NOT NULL, " &
+                            "Address2 national character(30) NOT NULL, City national character(20) NOT NULL, State national character(2) NOT NULL, " &
+                            "ZipCode national character(5) NOT NULL, ZipExt national character(4) NOT NULL, PRIMARY KEY (ID))",
+                            "INSERT INTO SiteInfo_2 SELECT ID, Name, Address1, Address2, City, State, ZipCode, ZipExt FROM SiteInfo",
+                            "DROP TABLE SiteInfo", "ALTER TABLE SiteInfo_2 RENAME TO SiteInfo", "PRAGMA foreign_keys = ON",
+                            "ALTER TABLE Process DROP COLUMN Param3", "ALTER TABLE GroupHD DROP COLUMN MachineType",
+                            "UPDATE ParamFC SET MaxCleanWeight = 450", "UPDATE Version SET DB_Version = 2"}
+            Scalar(strSQL)
+        Next
+        For Each strColumn In {"AmountWeightPrompt", "LogOut", "TrenchLvlOk", "IgnoreTrenchSwLvl", "ThirdWaterOverrideSec", "VOC_PurgeSecs",
+                               "VOC_SteamPID_Gain", "VOC_SteamPID_IntegrationTime", "VOC_SteamPID_DerivativeTime", "VOC_SteamPID_FilterTime", "VOC_CondenserPSI_Threshold"}
+            Scalar("ALTER TABLE ParamFC DROP COLUMN " & strColumn)
+        Next
+        Using m As New Modal(Modal.Click("Yes"))
+            UpdateDB()
+            Assert.Equal({"Database Update: Database Not Current, Update Database?"}, m.Seen)
+        End Using
+        Assert.Equal(9L, Scalar("SELECT max(DB_Version) FROM Version"))
+        Assert.Equal("New Laundry", Scalar("SELECT Name FROM SiteInfo WHERE ID = 1 AND RegionID = 1"))
+        Assert.Equal("RegionHD", Scalar("SELECT ""table"" FROM pragma_foreign_key_list('SiteInfo') WHERE ""from"" = 'RegionID'"))
+        Assert.Equal(450L, Scalar("SELECT MaxCleanWeight FROM ParamFC WHERE GroupID = 1"))
+        Assert.Equal(300L, Scalar("SELECT LogOut FROM ParamFC WHERE GroupID = 1"))
+    End Sub
+
+    <Fact>
     Public Sub ExitCancelledByAWindowKeepsTheConnectionAndExitClosesIt()
         Fresh()
         ' The main window's closing, as a formula window's Cancel hands it on (Cancel already set), then as Exit.

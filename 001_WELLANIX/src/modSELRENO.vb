@@ -353,13 +353,14 @@ Module modSELRENO
    End Function
 ''' <summary>
 ''' Deletes only the GroupHD row. GroupDT rows follow through ON DELETE CASCADE only when SQLite
-''' foreign key enforcement is on for cnSQLite. Errors are shown by ExecuteSQL and not returned.
+''' foreign key enforcement is on for cnSQLite. Errors are shown by ExecuteSQL, and the result is
+''' then False.
 ''' </summary>
 Public Function RemoveGroup(ByVal bytGruopID As Byte) As Boolean
    Dim da As SQLiteDataAdapter = New SQLiteDataAdapter
 
    da.SelectCommand = New SQLiteCommand("Delete FROM GroupHD WHERE(ID = " & bytGruopID & ")", cnSQLite)
-   ExecuteSQL(da)
+   RemoveGroup = ExecuteSQL(da)
 End Function
 
    ''' <summary>
@@ -386,15 +387,16 @@ End Function
 
    ''' <summary>
    ''' Runs the adapter's SelectCommand as a non-query. Errors are shown in a message box and
-   ''' swallowed, so callers carry on as if it had succeeded.
+   ''' give False; callers that ignore the result carry on as if it had succeeded.
    ''' </summary>
-   Public Sub ExecuteSQL(ByRef daNonQuerry As SQLiteDataAdapter)
+   Public Function ExecuteSQL(ByRef daNonQuerry As SQLiteDataAdapter) As Boolean
       Try ' to perform IO
          daNonQuerry.SelectCommand.ExecuteNonQuery()
+         ExecuteSQL = True
       Catch ex As Exception ' catch any errors here
          MsgBox(Err.Description)
       End Try ' finished with IO Exception handling
-   End Sub
+   End Function
 
    Public Sub CreateRegionTable()
       Dim daNonQuerry As New SQLiteDataAdapter
@@ -550,7 +552,7 @@ End Function
             ' eInst of 1 or less, or 18 or more, marks the end of a formula; CheckForEOF and the
             ' save routines use the same test. The pull stops at the first such source line and
             ' writes INST_EOF in its place.
-            If Formula(Loop1 + nFinal).eInst <= 1 Or Formula(Loop1 + nFinal).eInst >= 18 Then
+            If Loop1 <= 255 - nFinal AndAlso (Formula(Loop1 + nFinal).eInst <= 1 Or Formula(Loop1 + nFinal).eInst >= 18) Then
                Formula(Loop1).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_EOF
                Formula(Loop1).intParam1 = 0
                Formula(Loop1).intParam2 = 0
@@ -976,9 +978,9 @@ End Function
          ' delete all instructions for these formulas <<This group>>
          strCommand = "DELETE FROM " & strSQLType & " WHERE(GroupID = " & bytGroupID & ")"
          daFlushFormula.SelectCommand = New  SQLiteCommand(strCommand, cnSQLite)
-         ' A failed DELETE is shown by ExecuteSQL and does not reach the Catch below; the inserts
-         ' still run.
-         ExecuteSQL(daFlushFormula)
+         ' A failed DELETE is shown by ExecuteSQL; the inserts are then skipped and the result is
+         ' False.
+         If Not ExecuteSQL(daFlushFormula) Then Exit Try
 
          ' set DataSet
          strCommand = "SELECT * FROM " & strSQLType & " WHERE(GroupID = " & bytGroupID & ")"

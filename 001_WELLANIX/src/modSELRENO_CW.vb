@@ -93,6 +93,7 @@ Partial Module modSELRENO_CW
         Else
             ' Data Base Exists
         End If
+        cnSQLite.Close()
     End Sub
     Public Sub ConnectDB()
         Dim strFilePath As String = ""
@@ -112,6 +113,7 @@ Partial Module modSELRENO_CW
                 cnSQLite.Open()
             Catch ex As Exception
                 Dim X As Integer = MsgBox("Error Opening Database" & vbNewLine & ex.Message)
+                End
             End Try
 
         Else
@@ -124,6 +126,8 @@ Partial Module modSELRENO_CW
             Select Case I
                 Case MsgBoxResult.Yes
                     strFilePath = FindDB("")
+                    ' FindDB gives "" when the dialog is cancelled.
+                    If strFilePath = "" Then End
                     cnSQLite.ConnectionString = "Version=3; foreign keys=true; Data Source =" & strFilePath
                     Try
                         cnSQLite.Open()
@@ -132,6 +136,7 @@ Partial Module modSELRENO_CW
                         My.Settings.DB_Loc = strFilePath
                     Catch ex As Exception
                         Dim X As Integer = MsgBox("Error Opening Database" & vbNewLine & ex.Message)
+                        End
                     End Try
 
                 Case MsgBoxResult.No
@@ -145,6 +150,7 @@ Partial Module modSELRENO_CW
 
                     Catch ex As Exception
                         Dim X As Integer = MsgBox("Error Opening Database" & vbNewLine & ex.Message)
+                        End
                     End Try
 
                     ' Must Create Table
@@ -415,15 +421,17 @@ L0:
                     'Update to Version 3
                     CreateRegionTable()
                     ' CreateRegionTable runs first so the new foreign key has a Region table to
-                    ' point at. DEFAULT 1 gives every existing site region 1.
+                    ' point at. DEFAULT 1 gives every existing site region 1 and stays, as SQLite can
+                    ' neither drop a default nor add a constraint to a table. It refuses a REFERENCES
+                    ' column with a default while foreign keys are on, so they are off meanwhile.
                     da2.SelectCommand = New SQLiteCommand _
-                      ("ALTER TABLE SiteInfo ADD RegionID INT DEFAULT 1 NOT NULL", cnSQLite)
+                        ("PRAGMA foreign_keys = OFF", cnSQLite)
                     ExecuteSQL(da2)
                     da2.SelectCommand = New SQLiteCommand _
-                        ("ALTER TABLE SiteInfo ALTER COLUMN RegionID DROP DEFAULT", cnSQLite)
+                      ("ALTER TABLE SiteInfo ADD RegionID INT DEFAULT 1 NOT NULL REFERENCES RegionHD (ID) ON DELETE CASCADE ON UPDATE CASCADE", cnSQLite)
                     ExecuteSQL(da2)
                     da2.SelectCommand = New SQLiteCommand _
-                        ("ALTER TABLE SiteInfo ADD CONSTRAINT FK1 FOREIGN KEY (RegionID) REFERENCES Region (ID) ON DELETE CASCADE ON UPDATE CASCADE", cnSQLite)
+                        ("PRAGMA foreign_keys = ON", cnSQLite)
                     ExecuteSQL(da2)
                     drVersion.Item("DB_Version") = 3
                 Case 3
@@ -452,6 +460,13 @@ L0:
                     ExecuteSQL(da2)
                     ' Create Table ParamFC
                     CreateParamFC_Table()
+                    ' CreateParamFC_Table gives the version 9 columns. Those that the steps to
+                    ' versions 7 and 9 add are dropped again, so the copy below matches.
+                    For Each strColumn As String In {"TrenchLvlOk", "IgnoreTrenchSwLvl", "ThirdWaterOverrideSec", "VOC_PurgeSecs", "VOC_SteamPID_Gain",
+                                                     "VOC_SteamPID_IntegrationTime", "VOC_SteamPID_DerivativeTime", "VOC_SteamPID_FilterTime", "VOC_CondenserPSI_Threshold"}
+                        da2.SelectCommand = New SQLiteCommand("ALTER TABLE ParamFC DROP COLUMN " & strColumn, cnSQLite)
+                        ExecuteSQL(da2)
+                    Next
                     da2.SelectCommand = New SQLiteCommand _
                       ("INSERT INTO ParamFC SELECT * FROM ParamFC_5", cnSQLite)
                     ExecuteSQL(da2)

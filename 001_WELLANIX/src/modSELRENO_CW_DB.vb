@@ -427,6 +427,7 @@ Partial Module modSELRENO_CW
             Formula = GetFormulasDB(bytGroupID, eEO)
             FormulaStep = GetFormulasStepsDB(bytGroupID, eEO)
 
+            Dim binWriter As System.IO.BinaryWriter = Nothing, m_streamWriter As System.IO.StreamWriter = Nothing
             Try
                 If Not System.IO.Directory.Exists(FilePath) Then
                     System.IO.Directory.CreateDirectory(FilePath)
@@ -435,11 +436,11 @@ Partial Module modSELRENO_CW
                 strFileName = IIf(eEO = EnumEditOptions.EO_Formulas, "CW_01_F1.bin", "CW_01_FA1.bin")
                 ' FileMode.Create overwrites an existing file of the same name. The .bin and .xml
                 ' names depend on eEO, so formula and process exports do not overwrite each other.
-                Dim binWriter As New System.IO.BinaryWriter(System.IO.File.Open(FilePath & "\" & strFileName, System.IO.FileMode.Create))
+                binWriter = New System.IO.BinaryWriter(System.IO.File.Open(FilePath & "\" & strFileName, System.IO.FileMode.Create))
 
                 strFileName = IIf(eEO = EnumEditOptions.EO_Formulas, "CW_01_FP.xml", "CW_01_FAP.xml")
                 Dim fs1 As New System.IO.FileStream(FilePath & "\" & strFileName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
-                Dim m_streamWriter As New System.IO.StreamWriter(fs1)
+                m_streamWriter = New System.IO.StreamWriter(fs1)
 
                 frmMenu.status.Text = "Preparing " & EditOptions & " and Headers for " & FilePath
                 frmMenu.Update()
@@ -451,7 +452,8 @@ Partial Module modSELRENO_CW
 
                 ' WriteLine(String, Object) treats the text as a composite format string. There is
                 ' no placeholder in it, so the Chr(0) argument is never written and each call adds
-                ' only the text and a newline.
+                ' only the text and a newline. The lines with a name, step name or note go without
+                ' it, as a brace in that text would be read as a placeholder.
                 m_streamWriter.WriteLine("<?xml version=""1.0"" encoding=""UTF-8""?>", Chr(0))
                 m_streamWriter.WriteLine("<DATA>", Chr(0))
                 m_streamWriter.WriteLine("" & vbTab & "<Element Name=""gFormulaParam_xml"" Type=""PvParameter"">", Chr(0))
@@ -463,7 +465,7 @@ Partial Module modSELRENO_CW
                 '   for this, need to do the steps last
                 For bytFormulaID As Byte = 0 To 128
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & "<Group ID=""[" & bytFormulaID & "]"">", Chr(0))
-                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Name"" DataType=""STRING"" Value=""" & System.Web.HttpUtility.HtmlEncode(Formulas(bytFormulaID).strName) & """ />", Chr(0))
+                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Name"" DataType=""STRING"" Value=""" & System.Web.HttpUtility.HtmlEncode(Formulas(bytFormulaID).strName) & """ />")
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Group ID=""StepName"">", Chr(0))
 
                     For intFormulaStepID As Byte = 0 To 64
@@ -472,7 +474,7 @@ Partial Module modSELRENO_CW
                         ' HtmlEncode escapes quotes, ampersands and angle brackets so the text
                         ' stays inside the Value attribute.
                         StepName = CType(System.Web.HttpUtility.HtmlEncode(FormulaStep(bytFormulaID, intFormulaStepID).strName), Char())
-                        m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""[" & intFormulaStepID & "]"" DataType=""STRING"" Value=""" & New String(StepName) & """ />", Chr(0))
+                        m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""[" & intFormulaStepID & "]"" DataType=""STRING"" Value=""" & New String(StepName) & """ />")
                     Next intFormulaStepID
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "</Group>", Chr(0))
                     ' CUInt rounds a fractional weight to the nearest whole number, with halves
@@ -486,7 +488,7 @@ Partial Module modSELRENO_CW
 
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "</Group>", Chr(0))
 
-                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Notes"" DataType=""STRING"" Value=""" & System.Web.HttpUtility.HtmlEncode(Formulas(bytFormulaID).Notes) & """ />", Chr(0))
+                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Notes"" DataType=""STRING"" Value=""" & System.Web.HttpUtility.HtmlEncode(Formulas(bytFormulaID).Notes) & """ />")
 
 
                     ' This is the number of seconds since 1970-01-01 00:00, taken from the stored
@@ -550,7 +552,9 @@ Partial Module modSELRENO_CW
                 ' Exit Function here skips the success message appended after the Try.
                 Exit Function
             Finally
-
+                ' After an error the files are still open; a second Close does nothing.
+                If binWriter IsNot Nothing Then binWriter.Close()
+                If m_streamWriter IsNot Nothing Then m_streamWriter.Close()
             End Try
 
             If Len(strXferInfo) > 0 Then
