@@ -96,6 +96,12 @@ Public Class TransferTests
         For Each strFile In {"CW_01_F1.bin", "CW_01_FP.xml", "CW_01_FA1.bin", "CW_01_FAP.xml", "CW_01_FC.xml"}
             Assert.True(File.Exists(Path.Combine(strUSB, strFile)), strFile)
         Next
+        ' A machine's files may hold another group first, and a formula's name after its step names.
+        For Each strFile In {"CW_01_FP.xml", "CW_01_FC.xml"}
+            Dim strXml = File.ReadAllText(Path.Combine(strUSB, strFile)).Replace("<DATA>", "<DATA><Group ID=""Version""></Group>")
+            strXml = Text.RegularExpressions.Regex.Replace(strXml, "(<Property ID=""Name""[^>]*>)(\s*<Group ID=""StepName"">.*?</Group>)", "$2$1", Text.RegularExpressions.RegexOptions.Singleline)
+            File.WriteAllText(Path.Combine(strUSB, strFile), strXml)
+        Next
 
         WELLANIX.My.MySettings.Default.SelectedGroup = 2
         seen = Transfer("optXferFromUSB", Modal.Click("Yes"))
@@ -103,6 +109,23 @@ Public Class TransferTests
         Assert.Equal("", MissingInGroupTwo())
         Assert.Equal("1,1,3,0,0,0 1,2,5,600,0,0 1,3,1,0,0,0", Rows("SELECT Formula, Line, Instruction, Param1, Param2, Param3 FROM Formula WHERE GroupID = 2 AND Formula = 1"))
         Assert.Equal("Wash Rinse", Rows("SELECT Name FROM FormulaSteps WHERE GroupID = 2 ORDER BY Step"))
+    End Sub
+
+    <Fact>
+    Public Sub ToUsbAndFromUsbKeepDecimalPointsUnderADecimalCommaCulture()
+        SeedGroupOne()
+        Dim ciWas = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            Transfer("optXferToUSB", Modal.Click("Yes"))
+            WELLANIX.My.MySettings.Default.SelectedGroup = 2
+            Transfer("optXferFromUSB", Modal.Click("Yes"))
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = ciWas
+        End Try
+        Assert.Contains("<Property ID=""nChemMinWaterLevel"" DataType=""REAL"" Value=""12.5"" />", File.ReadAllText(Path.Combine(strUSB, "CW_01_FC.xml")))
+        Assert.Contains("<Property ID=""WetOutRatio"" DataType=""REAL"" Value=""1.5"" />", File.ReadAllText(Path.Combine(strUSB, "CW_01_FP.xml")))
+        Assert.Equal("12.5,0.75,1.5,2.25", Rows("SELECT p.ChemMinWaterLevel, p.SteamPID_Gain, f.WetOutRatio, f.SoilFactor FROM ParamFC p, FormulaHD f WHERE p.GroupID = 2 AND f.GroupID = 2 AND f.Formula = 1"))
     End Sub
 
     <Fact>
@@ -162,6 +185,11 @@ Public Class TransferTests
         Assert.Contains("Copy from Machine Problem: Can't accesss Formulas at \\localhost\Ixbemex\", seen)
         seen = Transfer("optXferFromUSB", Modal.Click("Yes"))
         Assert.Contains("Get Formulas From " & strUSB, seen.Select(Function(s) s.Split(":"c)(0)))
+        ' A formula file cut short.
+        Transfer("optXferToUSB", Modal.Click("Yes"))
+        File.WriteAllBytes(Path.Combine(strUSB, "CW_01_F1.bin"), New Byte(11) {})
+        seen = Transfer("optXferFromUSB", Modal.Click("Yes"))
+        Assert.Contains("Get Formulas From " & strUSB & ": Unable to read beyond the end of the stream.", seen)
         Assert.Equal(0L, Scalar("SELECT count(*) FROM Formula"))
 
         Using frm As New frmImportExportUtility With {.bytSiteID = 1}, m As New Modal(Modal.Click("Yes"))
@@ -190,12 +218,13 @@ Public Class TransferTests
 
     <Fact>
     Public Sub OneTouchImportTurnsOldStepsIntoInstructions()
-        ' Formula 1: a wash step with level, temperature, cold and hot fill, steam and chemical 1;
-        ' then extract high with both drains; then an empty step, the end of the formula.
+        ' Formula 1: a wash step with level, temperature, cold and hot fill, steam and chemical 1, and
+        ' fresh water (bit 14), which the factory option word leaves off; then extract high with both
+        ' drains; then an empty step, the end of the formula.
         Using bw As New BinaryWriter(File.Create(Path.Combine(strUSB, "Ixbemex", "20_01f64.bin")))
             For intStep = 1 To 128 * 64
                 Dim intLevel As Short = 0, intTemp As Short = 0, intTime As Short = 0, bytOut() As Byte = {0, 0, 0, 0}
-                If intStep = 1 Then intLevel = 10 : intTemp = 140 : intTime = 130 : bytOut = {&H7, 0, &H1, 0}
+                If intStep = 1 Then intLevel = 10 : intTemp = 140 : intTime = 130 : bytOut = {&H7, &H40, &H1, 0}
                 If intStep = 2 Then intTime = 60 : bytOut = {&H50, &H20, 0, 0}
                 bw.Write(intLevel) : bw.Write(intTemp) : bw.Write(intTime) : bw.Write(0S) : bw.Write(0S)
                 bw.Write(CByte(0)) : bw.Write(CByte(0)) : bw.Write(bytOut)

@@ -295,6 +295,8 @@ Partial Module modSELRENO_CW
                                         strTranslated = "  Auto Unload Default RPMs"
                                     Case E_CYL_MVMNT_TYPES.CMT_AUTO_UNLOAD_RPM
                                         strTranslated = "  Auto Unload Custom RPMs (" & stFormula.intParam2 & " RPMs)"
+                                    Case Else
+                                        strTranslated = "**Un-defined Cyl Mvmnt Inst**"
                                 End Select
                             Case Else
                                 strTranslated = "**Un-defined Cyl Mvmnt Inst**"
@@ -430,7 +432,7 @@ Partial Module modSELRENO_CW
                 strTranslated = "*Action "
                 '<<<22feb18   make it a simple name, add "action" when referencing it <<<<<<<<<<<<<<<
                 'getting rid of cup symbols...makes it easier to read???
-                If stFormula.intParam1 < 128 Then
+                If stFormula.intParam1 <= 128 Then
                     strTranslated &= arrFormName(stFormula.intParam1).strName
                 Else
                     strTranslated &= "Invalid"
@@ -453,6 +455,9 @@ Partial Module modSELRENO_CW
 
                             Case E_INSTRUCTIONS.INST_VOC_NO_SOLVENT_EXIT
                                 strTranslated = "  No Solvent Exit Early"
+
+                            Case Else
+                                strTranslated = "**Un-defined Inst**"
 
                         End Select
 

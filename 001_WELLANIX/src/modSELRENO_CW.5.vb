@@ -35,8 +35,8 @@ Partial Module modSELRENO_CW
 
         Try
             ' With XmlResolver set to Nothing, no external DTD or entity is fetched while the file
-            ' is read. Only this constructor is inside the Try, so exceptions from Read or from
-            ' the Convert calls below reach the caller.
+            ' is read. Exceptions from Read or from the Convert calls below are caught further
+            ' down, where the file is closed and False is returned.
             XMLReader = New System.Xml.XmlTextReader(filestr) With {.XmlResolver = Nothing}
 
         Catch ex As Exception
@@ -46,445 +46,454 @@ Partial Module modSELRENO_CW
 
         End Try
 
-        ' Skips forward to the Group whose first attribute is gParamFC. Under Option Compare Text,
-        ' these and all the name tests below ignore case. If no such group exists, the reader ends
-        ' at EOF, the main loop does nothing, and the defaults are stored.
-        While XMLReader.EOF = False
-
-            XMLReader.Read()
-
-            If XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "gParamFC" Then
-                Exit While
-            End If
-        End While
-
-        ' Each pass reads one node and offers it to every check below, in order. IsStartElement
-        ' moves past whitespace and comments, so the loop ends at the first end tag or text at
-        ' this level, normally the close of gParamFC.
-        Do While XMLReader.EOF = False
-
-            XMLReader.Read()
-
-            If XMLReader.IsStartElement() = False Then Exit Do
-
-            'Property #1
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nChemMinWaterLevel" Then
-                ' Properties are positional: attribute 0 holds the name and attribute 2 the value,
-                ' so attribute order in the file matters. Convert.ToDecimal parses with the
-                ' current culture.
-                structFC_Param.ChemMinWaterLevel = Convert.ToDecimal(XMLReader.GetAttribute(2))
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nExtractMaxWaterLevel" Then
-                structFC_Param.ExtractMaxWaterLevel = Convert.ToDecimal(XMLReader.GetAttribute(2))
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nSteamMinWaterLevel" Then
-                structFC_Param.SteamMinWaterLevel = Convert.ToDecimal(XMLReader.GetAttribute(2))
-            End If
-
-            ' Reads properties until the first element that is not one of the four PID names. End
-            ' tags are passed over, so the loop stops on the element after this group. That
-            ' element is then tested only by the checks that follow in this pass, so a property
-            ' whose check appears earlier is not picked up.
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "SteamPID_Param" Then
+        Try
+            ' Skips forward to the Group whose first attribute is gParamFC. Under Option Compare
+            ' Text, these and all the name tests below ignore case. If no such group exists, the
+            ' reader ends at EOF, the main loop does nothing, and the defaults are stored.
+            While XMLReader.EOF = False
 
                 XMLReader.Read()
 
-                Do While XMLReader.EOF = False
-
-                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
-
-                        If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Gain" Then
-                            structFC_Param.SteamPID_Param.Gain = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "IntegrationTime" Then
-                            structFC_Param.SteamPID_Param.IntegrationTime = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DerivativeTime" Then
-                            structFC_Param.SteamPID_Param.DerivativeTime = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "FilterTime" Then
-                            structFC_Param.SteamPID_Param.FilterTime = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                        Else
-                            Exit Do
-
-                        End If
-
-                    End If
-
-                    XMLReader.Read()
-
-                Loop
-
-            End If
-
-            ' Each slot is a child Group named like "[3]". The brackets are removed, "3" is
-            ' converted to slot 3, and LimitByte is applied with bounds 0 and 16. A non-numeric
-            ' name or a value above 255 makes Convert.ToByte throw.
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "ChemParam" Then
-
-                Do While XMLReader.EOF = False
-
-                    XMLReader.Read()
-
-                    ' An end tag here closes the ChemParam group itself; slot end tags are
-                    ' consumed by the inner loop.
-                    If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
-
-                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
-
-                        If XMLReader.Name = "Group" AndAlso Left(XMLReader.GetAttribute(0), 1) = "[" Then
-
-                            strInput = XMLReader.GetAttribute(0)
-                            strInput = Mid(strInput, 2, Len(strInput) - 2)
-                            bytChemSlot = LimitByte(0, Convert.ToByte(strInput), 16)
-
-                            Do While XMLReader.EOF = False
-
-                                XMLReader.Read()
-
-                                ' Slot groups need closing tags, because this loop stops only on
-                                ' an EndElement or on an unrecognised element.
-                                If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
-
-                                If XMLReader.NodeType = Xml.XmlNodeType.Element Then
-
-                                    If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Installed" Then
-                                        ' Convert.ToBoolean accepts only "True" or "False", in any
-                                        ' case, and throws on anything else.
-                                        structFC_Param.ChemParam(bytChemSlot).Installed = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-                                    ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Name" Then
-                                        structFC_Param.ChemParam(bytChemSlot).Name = XMLReader.GetAttribute(2)
-
-                                    ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "UnitsPerSec" Then
-                                        structFC_Param.ChemParam(bytChemSlot).UnitsPerSec = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                                    ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Units" Then
-                                        structFC_Param.ChemParam(bytChemSlot).Units = XMLReader.GetAttribute(2)
-
-                                    ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "bDisableSteam" Then
-                                        structFC_Param.ChemParam(bytChemSlot).DisableSteam = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-                                    Else
-                                        ' An unrecognised property ends this slot. The outer loop
-                                        ' then reads the next sibling, which is not a Group, so
-                                        ' parsing of the whole ChemParam group stops there.
-                                        Exit Do
-
-                                    End If
-
-                                End If
-                            Loop
-                        Else
-                            Exit Do
-                        End If
-                    End If
-                Loop
-
-            End If
-
-            ' Same slot scheme as ChemParam, with three properties per slot; the index goes
-            ' through the same bounds of 0 and 16.
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "FillParam" Then
-
-                Do While XMLReader.EOF = False
-
-                    XMLReader.Read()
-
-                    If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
-
-                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
-
-                        If XMLReader.Name = "Group" AndAlso Left(XMLReader.GetAttribute(0), 1) = "[" Then
-
-                            strInput = XMLReader.GetAttribute(0)
-                            strInput = Mid(strInput, 2, Len(strInput) - 2)
-                            bytFillSlot = LimitByte(0, Convert.ToByte(strInput), 16)
-
-                            Do While XMLReader.EOF = False
-
-                                XMLReader.Read()
-
-                                If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
-
-                                If XMLReader.NodeType = Xml.XmlNodeType.Element Then
-
-                                    If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Installed" Then
-                                        structFC_Param.FillParam(bytFillSlot).Installed = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-                                    ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "MeterInstalled" Then
-                                        structFC_Param.FillParam(bytFillSlot).MeterInstalled = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-                                    ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "K_Factor" Then
-                                        structFC_Param.FillParam(bytFillSlot).K_Factor = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                                    Else
-                                        Exit Do
-
-                                    End If
-
-                                End If
-                            Loop
-                        Else
-                            Exit Do
-                        End If
-                    End If
-                Loop
-
-            End If
-
-            ' Same slot scheme, with only Installed read per slot.
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "DrainParam" Then
-
-                Do While XMLReader.EOF = False
-
-                    XMLReader.Read()
-
-                    If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
-
-                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
-
-                        If XMLReader.Name = "Group" AndAlso Left(XMLReader.GetAttribute(0), 1) = "[" Then
-
-                            strInput = XMLReader.GetAttribute(0)
-                            strInput = Mid(strInput, 2, Len(strInput) - 2)
-                            bytDrainSlot = LimitByte(0, Convert.ToByte(strInput), 16)
-
-                            Do While XMLReader.EOF = False
-
-                                XMLReader.Read()
-
-                                If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
-
-                                If XMLReader.NodeType = Xml.XmlNodeType.Element Then
-
-                                    If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Installed" Then
-                                        structFC_Param.DrainParam(bytDrainSlot).Installed = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-                                    Else
-                                        Exit Do
-
-                                    End If
-
-                                End If
-                            Loop
-                        Else
-                            Exit Do
-                        End If
-                    End If
-                Loop
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DrainPeriod" Then
-                structFC_Param.DrainPeriod = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DrainDuty" Then
-                structFC_Param.DrainDuty = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nLevelLowerDeadband" Then
-                structFC_Param.LevelLowerDeadband = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nLevelUpperDeadband" Then
-                structFC_Param.LevelUpperDeadband = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tLowLevelMaint" Then
-                ' Timer values are parsed as whole numbers; a decimal point makes Convert.ToInt32
-                ' throw.
-                structFC_Param.LowLevelMaint = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tFillWatchDog" Then
-                structFC_Param.FillWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tSteamWatchDog" Then
-                structFC_Param.SteamWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tChemWatchDog" Then
-                structFC_Param.ChemWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tDrainWatchDog" Then
-                structFC_Param.DrainWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tUnloadWatchDog" Then
-                structFC_Param.UnloadWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tAutoAckWarning" Then
-                structFC_Param.AutoAckWarning = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nMaxMaintFills" Then
-                ' Values must lie within 0 to 65535, otherwise Convert.ToUInt16 throws.
-                structFC_Param.MaxMaintFills = Convert.ToUInt16(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nMaxMaintSteams" Then
-                structFC_Param.MaxMaintSteams = Convert.ToUInt16(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tLvlSatisfied" Then
-                structFC_Param.LvlSatisfied = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nLevelSamples" Then
-                structFC_Param.LevelSamples = Convert.ToUInt16(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "MaxCleanWeight" Then
-                structFC_Param.MaxCleanWeight = Convert.ToUInt16(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLServerName" Then
-                structFC_Param.SQLServerName = XMLReader.GetAttribute(2)
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLServerUserName" Then
-                structFC_Param.SQLServerUserName = XMLReader.GetAttribute(2)
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLServerPassword" Then
-                structFC_Param.SQLServerPassword = XMLReader.GetAttribute(2)
-
-            End If
-
-            ' The attribute name is matched exactly as spelled here, so the file must use the same
-            ' spelling.
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLSeverdbName" Then
-                structFC_Param.SQLSeverdbName = XMLReader.GetAttribute(2)
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "MaxFillLevel" Then
-                ' Values must lie within 0 to 255, otherwise Convert.ToByte throws.
-                structFC_Param.MaxFillLevel = Convert.ToByte(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "BalAttemptLimit" Then
-                structFC_Param.BalAttemptLimit = Convert.ToByte(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "ReverseDrains" Then
-                structFC_Param.ReverseDrains = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SteamSatisfyHoldTimer" Then
-                structFC_Param.SteamSatisfyHoldTimer = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "HoldChemTimers" Then
-                structFC_Param.HoldChemTimers = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "AmountWeightPrompt" Then
-                structFC_Param.AmountWeightPrompt = Convert.ToBoolean(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tLogOut" Then
-                structFC_Param.LogOut = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tTrenchLvlOk" Then
-                structFC_Param.TrenchLvlOk = Convert.ToInt32(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "IgnoreTrenchFloatLvl" Then
-                ' The XML name IgnoreTrenchFloatLvl fills the field IgnoreTrenchSwLvl.
-                structFC_Param.IgnoreTrenchSwLvl = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "ThirdWaterOverrideSec" Then
-                structFC_Param.ThirdWaterOverrideSec = Convert.ToUInt16(XMLReader.GetAttribute(2))
-
-            End If
-
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "PurgeSecs" Then
-                ' The XML name PurgeSecs fills VOC_PurgeSecs.
-                structFC_Param.VOC_PurgeSecs = Convert.ToUInt16(XMLReader.GetAttribute(2))
-
-            End If
-
-            ' Parsed the same way as SteamPID_Param, including leaving the reader on the element
-            ' after the group.
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "VOC_SteamPID_Param" Then
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "gParamFC" Then
+                    Exit While
+                End If
+            End While
+
+            ' Each pass reads one node and offers it to every check below, in order.
+            ' IsStartElement moves past whitespace and comments, so the loop ends at the first end
+            ' tag or text at this level, normally the close of gParamFC.
+            Do While XMLReader.EOF = False
 
                 XMLReader.Read()
 
-                Do While XMLReader.EOF = False
+                If XMLReader.IsStartElement() = False Then Exit Do
 
-                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+                'Property #1
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nChemMinWaterLevel" Then
+                    ' Properties are positional: attribute 0 holds the name and attribute 2 the
+                    ' value, so attribute order in the file matters. Convert.ToDecimal parses with
+                    ' the invariant culture, so the decimal separator is a point, as the file is
+                    ' written.
+                    structFC_Param.ChemMinWaterLevel = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+                End If
 
-                        If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Gain" Then
-                            structFC_Param.VOC_SteamPID_Param.Gain = Convert.ToDecimal(XMLReader.GetAttribute(2))
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nExtractMaxWaterLevel" Then
+                    structFC_Param.ExtractMaxWaterLevel = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+                End If
 
-                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "IntegrationTime" Then
-                            structFC_Param.VOC_SteamPID_Param.IntegrationTime = Convert.ToDecimal(XMLReader.GetAttribute(2))
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nSteamMinWaterLevel" Then
+                    structFC_Param.SteamMinWaterLevel = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+                End If
 
-                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DerivativeTime" Then
-                            structFC_Param.VOC_SteamPID_Param.DerivativeTime = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "FilterTime" Then
-                            structFC_Param.VOC_SteamPID_Param.FilterTime = Convert.ToDecimal(XMLReader.GetAttribute(2))
-
-                        Else
-                            Exit Do
-
-                        End If
-
-                    End If
+                ' Reads properties until the first element that is not one of the four PID names.
+                ' End tags are passed over, so the loop stops on the element after this group.
+                ' That element is then tested only by the checks that follow in this pass, so a
+                ' property whose check appears earlier is not picked up.
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "SteamPID_Param" Then
 
                     XMLReader.Read()
 
-                Loop
+                    Do While XMLReader.EOF = False
 
-            End If
+                        If XMLReader.NodeType = Xml.XmlNodeType.Element Then
 
-            ' Placed after the VOC PID check, so this property is read in the same pass when it
-            ' directly follows that group.
-            If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "VOC_CondenserPSI_Threshold" Then
-                structFC_Param.VOC_CondenserPSI_Threshold = Convert.ToDecimal(XMLReader.GetAttribute(2))
+                            If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Gain" Then
+                                structFC_Param.SteamPID_Param.Gain = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
 
-            End If
+                            ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "IntegrationTime" Then
+                                structFC_Param.SteamPID_Param.IntegrationTime = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                            ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DerivativeTime" Then
+                                structFC_Param.SteamPID_Param.DerivativeTime = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                            ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "FilterTime" Then
+                                structFC_Param.SteamPID_Param.FilterTime = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                            Else
+                                Exit Do
+
+                            End If
+
+                        End If
+
+                        XMLReader.Read()
+
+                    Loop
+
+                End If
+
+                ' Each slot is a child Group named like "[3]". The brackets are removed, "3" is
+                ' converted to slot 3, and LimitByte is applied with bounds 0 and 16. A
+                ' non-numeric name or a value above 255 makes Convert.ToByte throw.
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "ChemParam" Then
+
+                    Do While XMLReader.EOF = False
+
+                        XMLReader.Read()
+
+                        ' An end tag here closes the ChemParam group itself; slot end tags are
+                        ' consumed by the inner loop.
+                        If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
+
+                        If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+
+                            If XMLReader.Name = "Group" AndAlso Left(XMLReader.GetAttribute(0), 1) = "[" Then
+
+                                strInput = XMLReader.GetAttribute(0)
+                                strInput = Mid(strInput, 2, Len(strInput) - 2)
+                                bytChemSlot = LimitByte(0, Convert.ToByte(strInput), 16)
+
+                                Do While XMLReader.EOF = False
+
+                                    XMLReader.Read()
+
+                                    ' Slot groups need closing tags, because this loop stops only
+                                    ' on an EndElement or on an unrecognised element.
+                                    If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
+
+                                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+
+                                        If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Installed" Then
+                                            ' Convert.ToBoolean accepts only "True" or "False", in
+                                            ' any case, and throws on anything else.
+                                            structFC_Param.ChemParam(bytChemSlot).Installed = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Name" Then
+                                            structFC_Param.ChemParam(bytChemSlot).Name = XMLReader.GetAttribute(2)
+
+                                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "UnitsPerSec" Then
+                                            structFC_Param.ChemParam(bytChemSlot).UnitsPerSec = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Units" Then
+                                            structFC_Param.ChemParam(bytChemSlot).Units = XMLReader.GetAttribute(2)
+
+                                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "bDisableSteam" Then
+                                            structFC_Param.ChemParam(bytChemSlot).DisableSteam = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                                        Else
+                                            ' An unrecognised property ends this slot. The outer
+                                            ' loop then reads the next sibling, which is not a
+                                            ' Group, so parsing of the whole ChemParam group stops
+                                            ' there.
+                                            Exit Do
+
+                                        End If
+
+                                    End If
+                                Loop
+                            Else
+                                Exit Do
+                            End If
+                        End If
+                    Loop
+
+                End If
+
+                ' Same slot scheme as ChemParam, with three properties per slot; the index is
+                ' bounded to 0..4, the upper index of FillParam.
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "FillParam" Then
+
+                    Do While XMLReader.EOF = False
+
+                        XMLReader.Read()
+
+                        If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
+
+                        If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+
+                            If XMLReader.Name = "Group" AndAlso Left(XMLReader.GetAttribute(0), 1) = "[" Then
+
+                                strInput = XMLReader.GetAttribute(0)
+                                strInput = Mid(strInput, 2, Len(strInput) - 2)
+                                bytFillSlot = LimitByte(0, Convert.ToByte(strInput), 4)
+
+                                Do While XMLReader.EOF = False
+
+                                    XMLReader.Read()
+
+                                    If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
+
+                                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+
+                                        If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Installed" Then
+                                            structFC_Param.FillParam(bytFillSlot).Installed = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "MeterInstalled" Then
+                                            structFC_Param.FillParam(bytFillSlot).MeterInstalled = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                                        ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "K_Factor" Then
+                                            structFC_Param.FillParam(bytFillSlot).K_Factor = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                                        Else
+                                            Exit Do
+
+                                        End If
+
+                                    End If
+                                Loop
+                            Else
+                                Exit Do
+                            End If
+                        End If
+                    Loop
+
+                End If
+
+                ' Same slot scheme, with only Installed read per slot; the index is bounded to
+                ' 0..2, the upper index of DrainParam.
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "DrainParam" Then
+
+                    Do While XMLReader.EOF = False
+
+                        XMLReader.Read()
+
+                        If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
+
+                        If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+
+                            If XMLReader.Name = "Group" AndAlso Left(XMLReader.GetAttribute(0), 1) = "[" Then
+
+                                strInput = XMLReader.GetAttribute(0)
+                                strInput = Mid(strInput, 2, Len(strInput) - 2)
+                                bytDrainSlot = LimitByte(0, Convert.ToByte(strInput), 2)
+
+                                Do While XMLReader.EOF = False
+
+                                    XMLReader.Read()
+
+                                    If XMLReader.NodeType = Xml.XmlNodeType.EndElement Then Exit Do
+
+                                    If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+
+                                        If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Installed" Then
+                                            structFC_Param.DrainParam(bytDrainSlot).Installed = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                                        Else
+                                            Exit Do
+
+                                        End If
+
+                                    End If
+                                Loop
+                            Else
+                                Exit Do
+                            End If
+                        End If
+                    Loop
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DrainPeriod" Then
+                    structFC_Param.DrainPeriod = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DrainDuty" Then
+                    structFC_Param.DrainDuty = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nLevelLowerDeadband" Then
+                    structFC_Param.LevelLowerDeadband = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nLevelUpperDeadband" Then
+                    structFC_Param.LevelUpperDeadband = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tLowLevelMaint" Then
+                    ' Timer values are parsed as whole numbers; a decimal point makes
+                    ' Convert.ToInt32 throw.
+                    structFC_Param.LowLevelMaint = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tFillWatchDog" Then
+                    structFC_Param.FillWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
 
 
-        Loop
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tSteamWatchDog" Then
+                    structFC_Param.SteamWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tChemWatchDog" Then
+                    structFC_Param.ChemWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tDrainWatchDog" Then
+                    structFC_Param.DrainWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tUnloadWatchDog" Then
+                    structFC_Param.UnloadWatchDog = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tAutoAckWarning" Then
+                    structFC_Param.AutoAckWarning = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nMaxMaintFills" Then
+                    ' Values must lie within 0 to 65535, otherwise Convert.ToUInt16 throws.
+                    structFC_Param.MaxMaintFills = Convert.ToUInt16(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nMaxMaintSteams" Then
+                    structFC_Param.MaxMaintSteams = Convert.ToUInt16(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tLvlSatisfied" Then
+                    structFC_Param.LvlSatisfied = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "nLevelSamples" Then
+                    structFC_Param.LevelSamples = Convert.ToUInt16(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "MaxCleanWeight" Then
+                    structFC_Param.MaxCleanWeight = Convert.ToUInt16(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLServerName" Then
+                    structFC_Param.SQLServerName = XMLReader.GetAttribute(2)
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLServerUserName" Then
+                    structFC_Param.SQLServerUserName = XMLReader.GetAttribute(2)
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLServerPassword" Then
+                    structFC_Param.SQLServerPassword = XMLReader.GetAttribute(2)
+
+                End If
+
+                ' The attribute name is matched exactly as spelled here, so the file must use the
+                ' same spelling.
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SQLSeverdbName" Then
+                    structFC_Param.SQLSeverdbName = XMLReader.GetAttribute(2)
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "MaxFillLevel" Then
+                    ' Values must lie within 0 to 255, otherwise Convert.ToByte throws.
+                    structFC_Param.MaxFillLevel = Convert.ToByte(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "BalAttemptLimit" Then
+                    structFC_Param.BalAttemptLimit = Convert.ToByte(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "ReverseDrains" Then
+                    structFC_Param.ReverseDrains = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "SteamSatisfyHoldTimer" Then
+                    structFC_Param.SteamSatisfyHoldTimer = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "HoldChemTimers" Then
+                    structFC_Param.HoldChemTimers = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "AmountWeightPrompt" Then
+                    structFC_Param.AmountWeightPrompt = Convert.ToBoolean(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tLogOut" Then
+                    structFC_Param.LogOut = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "tTrenchLvlOk" Then
+                    structFC_Param.TrenchLvlOk = Convert.ToInt32(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "IgnoreTrenchFloatLvl" Then
+                    ' The XML name IgnoreTrenchFloatLvl fills the field IgnoreTrenchSwLvl.
+                    structFC_Param.IgnoreTrenchSwLvl = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "ThirdWaterOverrideSec" Then
+                    structFC_Param.ThirdWaterOverrideSec = Convert.ToUInt16(XMLReader.GetAttribute(2))
+
+                End If
+
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "PurgeSecs" Then
+                    ' The XML name PurgeSecs fills VOC_PurgeSecs.
+                    structFC_Param.VOC_PurgeSecs = Convert.ToUInt16(XMLReader.GetAttribute(2))
+
+                End If
+
+                ' Parsed the same way as SteamPID_Param, including leaving the reader on the
+                ' element after the group.
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Group" AndAlso XMLReader.GetAttribute(0) = "VOC_SteamPID_Param" Then
+
+                    XMLReader.Read()
+
+                    Do While XMLReader.EOF = False
+
+                        If XMLReader.NodeType = Xml.XmlNodeType.Element Then
+
+                            If XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "Gain" Then
+                                structFC_Param.VOC_SteamPID_Param.Gain = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                            ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "IntegrationTime" Then
+                                structFC_Param.VOC_SteamPID_Param.IntegrationTime = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                            ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "DerivativeTime" Then
+                                structFC_Param.VOC_SteamPID_Param.DerivativeTime = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                            ElseIf XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "FilterTime" Then
+                                structFC_Param.VOC_SteamPID_Param.FilterTime = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                            Else
+                                Exit Do
+
+                            End If
+
+                        End If
+
+                        XMLReader.Read()
+
+                    Loop
+
+                End If
+
+                ' Placed after the VOC PID check, so this property is read in the same pass when
+                ' it directly follows that group.
+                If XMLReader.NodeType = Xml.XmlNodeType.Element AndAlso XMLReader.Name = "Property" AndAlso XMLReader.GetAttribute(0) = "VOC_CondenserPSI_Threshold" Then
+                    structFC_Param.VOC_CondenserPSI_Threshold = Convert.ToDecimal(XMLReader.GetAttribute(2), System.Globalization.CultureInfo.InvariantCulture)
+
+                End If
+
+
+            Loop
+        Catch ex As Exception
+            XMLReader.Close()
+            MsgBox(ex.Message, MsgBoxStyle.Critical, "Get Formula Control Parameters From XML")
+            Return False
+        End Try
 
         ' The file is closed before any database work, which releases the USB file even when a
         ' write fails.

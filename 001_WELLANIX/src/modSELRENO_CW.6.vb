@@ -17,6 +17,7 @@ Partial Module modSELRENO_CW
         Dim fcParams As ST_ParamFC
         Dim fileName As String
         Dim i As Integer
+        Dim sw As System.IO.StreamWriter = Nothing
 
         success = False
         ' If the group lookup fails, no file is written, strXferInfo is left unchanged and False
@@ -35,7 +36,7 @@ Partial Module modSELRENO_CW
                 Dim fs As New System.IO.FileStream(FilePath & "\" & fileName, System.IO.FileMode.Create, System.IO.FileAccess.Write)
                 ' StreamWriter's default encoding is UTF-8, which matches the declaration written
                 ' in the header.
-                Dim sw As New System.IO.StreamWriter(fs)
+                sw = New System.IO.StreamWriter(fs)
 
                 frmMenu.status.Text = "Preparing Formula Control Parameters for " & FilePath
                 frmMenu.Update()
@@ -50,16 +51,16 @@ Partial Module modSELRENO_CW
 
                 ' Property IDs are the names the controller matches on during import, so they must
                 ' stay exactly as written even where they differ from the field name, as with
-                ' PurgeSecs and IgnoreTrenchFloatLvl. Numbers are turned into text with the
-                ' current culture's number format.
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nChemMinWaterLevel"" DataType=""REAL"" Value=""" & fcParams.ChemMinWaterLevel & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nExtractMaxWaterLevel"" DataType=""REAL"" Value=""" & fcParams.ExtractMaxWaterLevel & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nSteamMinWaterLevel"" DataType=""REAL"" Value=""" & fcParams.SteamMinWaterLevel & """ />")
+                ' PurgeSecs and IgnoreTrenchFloatLvl. REAL values are turned into text with the
+                ' invariant culture, so the decimal separator is always a point.
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nChemMinWaterLevel"" DataType=""REAL"" Value=""" & fcParams.ChemMinWaterLevel.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nExtractMaxWaterLevel"" DataType=""REAL"" Value=""" & fcParams.ExtractMaxWaterLevel.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nSteamMinWaterLevel"" DataType=""REAL"" Value=""" & fcParams.SteamMinWaterLevel.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Group ID=""SteamPID_Param"">")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""Gain"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.Gain & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""IntegrationTime"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.IntegrationTime & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""DerivativeTime"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.DerivativeTime & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""FilterTime"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.FilterTime & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""Gain"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.Gain.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""IntegrationTime"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.IntegrationTime.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""DerivativeTime"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.DerivativeTime.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""FilterTime"" DataType=""REAL"" Value=""" & fcParams.SteamPID_Param.FilterTime.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "</Group>")
 
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Group ID=""ChemParam"">")
@@ -75,7 +76,7 @@ Partial Module modSELRENO_CW
                     ' Free text is HTML-encoded so that quotes, ampersands and angle brackets
                     ' cannot end the attribute early. Numeric values are written unencoded.
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Name"" DataType=""STRING"" Value=""" & HttpUtility.HtmlEncode(fcParams.ChemParam(i).Name) & """ />")
-                    sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""UnitsPerSec"" DataType=""REAL"" Value=""" & fcParams.ChemParam(i).UnitsPerSec & """ />")
+                    sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""UnitsPerSec"" DataType=""REAL"" Value=""" & fcParams.ChemParam(i).UnitsPerSec.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Units"" DataType=""STRING"" Value=""" & HttpUtility.HtmlEncode(fcParams.ChemParam(i).Units) & """ />")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""bDisableSteam"" DataType=""BOOL"" Value=""" & IIf(fcParams.ChemParam(i).DisableSteam = True, "true", "false") & """ />")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "</Group>")
@@ -88,7 +89,7 @@ Partial Module modSELRENO_CW
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Group ID=""[" & i & "]"">")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Installed"" DataType=""BOOL"" Value=""" & IIf(fcParams.FillParam(i).Installed = True, "true", "false") & """ />")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""MeterInstalled"" DataType=""BOOL"" Value=""" & IIf(fcParams.FillParam(i).MeterInstalled = True, "true", "false") & """ />")
-                    sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""K_Factor"" DataType=""REAL"" Value=""" & fcParams.FillParam(i).K_Factor & """ />")
+                    sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""K_Factor"" DataType=""REAL"" Value=""" & fcParams.FillParam(i).K_Factor.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "</Group>")
                 Next i
                 sw.WriteLine(vbTab & vbTab & vbTab & "</Group>")
@@ -102,11 +103,11 @@ Partial Module modSELRENO_CW
                 Next i
                 sw.WriteLine(vbTab & vbTab & vbTab & "</Group>")
 
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""DrainPeriod"" DataType=""REAL"" Value=""" & fcParams.DrainPeriod & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""DrainDuty"" DataType=""REAL"" Value=""" & fcParams.DrainDuty & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""DrainPeriod"" DataType=""REAL"" Value=""" & fcParams.DrainPeriod.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""DrainDuty"" DataType=""REAL"" Value=""" & fcParams.DrainDuty.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
 
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nLevelLowerDeadband"" DataType=""REAL"" Value=""" & fcParams.LevelLowerDeadband & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nLevelUpperDeadband"" DataType=""REAL"" Value=""" & fcParams.LevelUpperDeadband & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nLevelLowerDeadband"" DataType=""REAL"" Value=""" & fcParams.LevelLowerDeadband.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""nLevelUpperDeadband"" DataType=""REAL"" Value=""" & fcParams.LevelUpperDeadband.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""tLowLevelMaint"" DataType=""TIME"" Value=""" & fcParams.LowLevelMaint & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""tFillWatchDog"" DataType=""TIME"" Value=""" & fcParams.FillWatchDog & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""tSteamWatchDog"" DataType=""TIME"" Value=""" & fcParams.SteamWatchDog & """ />")
@@ -135,17 +136,17 @@ Partial Module modSELRENO_CW
                 'Xfer Parameters above this line
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""tLogOut"" DataType=""TIME"" Value=""" & fcParams.LogOut & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""tTrenchLvlOk"" DataType=""TIME"" Value=""" & fcParams.TrenchLvlOk & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""IgnoreTrenchFloatLvl"" DataType=""REAL"" Value=""" & fcParams.IgnoreTrenchSwLvl & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""IgnoreTrenchFloatLvl"" DataType=""REAL"" Value=""" & fcParams.IgnoreTrenchSwLvl.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""ThirdWaterOverrideSec"" DataType=""UINT"" Value=""" & fcParams.ThirdWaterOverrideSec & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""PurgeSecs"" DataType=""UINT"" Value=""" & fcParams.VOC_PurgeSecs & """ />")
 
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Group ID=""VOC_SteamPID_Param"">")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""Gain"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.Gain & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""IntegrationTime"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.IntegrationTime & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""DerivativeTime"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.DerivativeTime & """ />")
-                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""FilterTime"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.FilterTime & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""Gain"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.Gain.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""IntegrationTime"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.IntegrationTime.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""DerivativeTime"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.DerivativeTime.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Property ID=""FilterTime"" DataType=""REAL"" Value=""" & fcParams.VOC_SteamPID_Param.FilterTime.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
                 sw.WriteLine(vbTab & vbTab & vbTab & "</Group>")
-                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""VOC_CondenserPSI_Threshold"" DataType=""REAL"" Value=""" & fcParams.VOC_CondenserPSI_Threshold & """ />")
+                sw.WriteLine(vbTab & vbTab & vbTab & "<Property ID=""VOC_CondenserPSI_Threshold"" DataType=""REAL"" Value=""" & fcParams.VOC_CondenserPSI_Threshold.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />")
 
                 sw.WriteLine(vbTab & vbTab & "</Group>")
                 sw.WriteLine(vbTab & "</Element>")
@@ -156,6 +157,7 @@ Partial Module modSELRENO_CW
 
                 success = True
             Catch ex As Exception
+                If sw IsNot Nothing Then sw.Close()
                 MsgBox(ex.Message, MsgBoxStyle.Critical, "Formula Control Parameter Export Error")
                 If Len(strXferInfo) > 0 Then
                     strXferInfo = strXferInfo & "," & vbCrLf

@@ -244,6 +244,7 @@ Partial Module modSELRENO_CW
         Dim stFormulaG1(128, 64) As FormulaG1_Struct
         Dim stFormulaHD_G1(128) As FormulaHD_G1_Struct
         Dim strFileName As String
+        Dim reader As BinaryReader = Nothing
 
         ' The deadbands and option word read here feed the level, temperature and zone-water
         ' conversions below.
@@ -256,9 +257,9 @@ Partial Module modSELRENO_CW
         Try
             frmMenu.status.Text = "Converting Formulas from Binary"
             ' A missing file, or one shorter than 128 × 64 × 16 = 131,072 bytes, raises an
-            ' exception here or in the reads. The Catch then shows a message and ends the import
-            ' with nothing saved.
-            Dim reader As New BinaryReader(File.Open(strFileName, FileMode.Open))
+            ' exception here or in the reads. The Catch then closes the file, shows a message and
+            ' ends the import with nothing saved.
+            reader = New BinaryReader(File.Open(strFileName, FileMode.Open, FileAccess.Read))
             ' Each step is 16 bytes, five little-endian Int16 values then six bytes, stored
             ' formula by formula. The read order must match the file exactly or every later step
             ' shifts.
@@ -279,6 +280,7 @@ Partial Module modSELRENO_CW
             Next
             reader.Close()
         Catch ee As Exception
+            If reader IsNot Nothing Then reader.Close()
             MsgBox(ee.Message, MsgBoxStyle.Critical, "Formula Import Error")
             Exit Sub
         End Try
@@ -415,7 +417,7 @@ Partial Module modSELRENO_CW
                     If IncInst(intCol) = False Then Exit Do
                     stFormula(intRow, intCol).eInst = E_INSTRUCTIONS.INST_ZONE_WATERS
                     Dim nOPTWD1 As Boolean
-                    nOPTWD1 = CBool(stParamFC_G1.nOptWord1 Or 1)
+                    nOPTWD1 = CBool(stParamFC_G1.nOptWord1 And 1)
                     ' The zone-water branches split on bits 0 and 1 and on whether bit 5, or bit
                     ' 14 together with nOPTWD1, is set. VB gives And higher precedence than Or, so
                     ' the unbracketed "bolTestBits(5) Or nOPTWD1 And bolTestBits(14)" in the later

@@ -499,11 +499,11 @@ Partial Module modSELRENO_CW
                     End If
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""TimeStamp"" DataType=""DATE_AND_TIME"" Value=""" & CStr(dblUnixTime) & """ />", Chr(0))
 
-                    ' CStr formats by the current culture, so the decimal separator depends on the
-                    ' PC's regional settings.
-                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""WetOutRatio"" DataType=""REAL"" Value=""" & CStr(Formulas(bytFormulaID).WetOutRatio) & """ />", Chr(0))
-                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""SoilFactor"" DataType=""REAL"" Value=""" & CStr(Formulas(bytFormulaID).SoilFactor) & """ />", Chr(0))
-                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""ExtractedWaterRetention"" DataType=""REAL"" Value=""" & CStr(Formulas(bytFormulaID).ExtractedWaterRetention) & """ />", Chr(0))
+                    ' These are formatted with the invariant culture, so the decimal separator is
+                    ' always a point, whatever the PC's regional settings.
+                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""WetOutRatio"" DataType=""REAL"" Value=""" & Formulas(bytFormulaID).WetOutRatio.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />", Chr(0))
+                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""SoilFactor"" DataType=""REAL"" Value=""" & Formulas(bytFormulaID).SoilFactor.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />", Chr(0))
+                    m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""ExtractedWaterRetention"" DataType=""REAL"" Value=""" & Formulas(bytFormulaID).ExtractedWaterRetention.ToString(System.Globalization.CultureInfo.InvariantCulture) & """ />", Chr(0))
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & "</Group>", Chr(0))
 
                     ' Each step is written as a 4-byte instruction code (after LimitInst),
