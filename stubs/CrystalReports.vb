@@ -63,8 +63,12 @@ Namespace CrystalDecisions.CrystalReports.Engine
             ParameterFields.Add(New CrystalDecisions.Shared.ParameterField With {.Name = name})
         End Sub
 
+        ''' <summary>The report keeps a copy of the data as it is now; later changes to dataSet don't reach it.</summary>
         Public Sub SetDataSource(dataSet As DataSet)
-            dsSource = dataSet
+            dsSource = New DataSet(dataSet.DataSetName)
+            For Each dt As DataTable In dataSet.Tables
+                dsSource.Tables.Add(dt.TableName).Load(dt.CreateDataReader())
+            Next
         End Sub
 
         Public Sub SetParameterValue(name As String, val As Object)

@@ -132,15 +132,20 @@ Public Class ReportTests
         AddAlarmHist("A", 4, Date.Today)
         AddAlarmHist("B", 5, Date.Today.AddDays(-3))
 
-        Dim rpt As ReportDocument = Nothing
+        Dim rpt As ReportDocument = Nothing, rptRefresh As ReportDocument = Nothing
         Using m As New Modal(Sub(f)
-                                 rpt = DirectCast(f, frmCR_AlarmHist).CrystalReportViewer1.ReportSource
+                                 Dim frm = DirectCast(f, frmCR_AlarmHist)
+                                 rpt = frm.CrystalReportViewer1.ReportSource
+                                 frm.dtpFrom.Value = Date.Today.AddDays(-9)
+                                 frm.cmdRefresh.PerformClick()
+                                 rptRefresh = frm.CrystalReportViewer1.ReportSource
                                  f.Close()
                              End Sub)
             WELLANIX.My.MyProject.Forms.frmMenu.AlarmHistoryToolStripMenuItem.PerformClick()
         End Using
         Try
             Assert.Equal({2, 3}, rpt.DataSource.Tables("AlarmHist").Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("AH_Code"))))
+            Assert.Equal({1, 2, 3}, rptRefresh.DataSource.Tables("AlarmHist").Rows.Cast(Of DataRow)().Select(Function(dr) CInt(dr("AH_Code"))))
             Assert.Equal(New Object() {True}, rpt.ParameterFields("bolGroupAlarms").CurrentValues)
         Finally
             WELLANIX.My.MyProject.Forms.frmCR_AlarmHist.Dispose()

@@ -101,12 +101,12 @@ Public Class frmCR_AlarmHist
         Dim rpParam As ParameterFields
 
         rpParam = rptCrystal.ParameterFields
-        rptCrystal.SetDataSource(ds)
-        CrystalReportViewer1.ReportSource = rptCrystal
         ' AlarmHist is emptied before the refill so each refresh holds only the current date
-        ' range.
+        ' range. The report takes the data when it is set, so it is set after the refill.
         ds.AlarmHist.Clear()
         FillAlarmHist()
+        rptCrystal.SetDataSource(ds)
+        CrystalReportViewer1.ReportSource = rptCrystal
 
         SetDateRange(rpParam, dtpFrom.Value.ToShortDateString, dtpTo.Value.ToShortDateString)
         rptCrystal.SetParameterValue("bolGroupAlarms", chkGroupAlarms.Checked)

@@ -126,17 +126,16 @@ Public Class frmCR_FormulaHist
         Dim rpt As New CR_FormulaHist
         Dim myParameterFields As ParameterFields = rpt.ParameterFields
 
-        ' The report is bound to the dataset before refilling. The new rows show when the viewer
-        ' refreshes at the end.
-        rpt.SetDataSource(ds)
-        CrystalReportViewer1.ReportSource = rpt
-
         ' Fill adds to what the tables already hold, so without clearing, rows from the previous
         ' range would remain in the report.
         ds.FormulaHist.Clear()
         ds.AlarmHist.Clear()
 
         Call FillFormulaHist()
+
+        ' The report takes the data when it is set, so it is bound after the refill.
+        rpt.SetDataSource(ds)
+        CrystalReportViewer1.ReportSource = rpt
 
         SetDateRange(myParameterFields, dtpFrom.Value.ToShortDateString, dtpTo.Value.ToShortDateString)
 

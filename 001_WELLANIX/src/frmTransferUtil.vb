@@ -221,10 +221,9 @@ RetryMachine:
         ' applies these credentials only to outbound network access, so local file access in
         ' TempPath keeps the current user's rights.
         If LogonUser("<USERNAME>", "\", "<PASSWORD>", 9, 3, tokenHandle) Then
-            Dim newId As New WindowsIdentity(tokenHandle)
-            ' The Using block reverts the impersonation on every exit, including the Return
-            ' statements inside the Catch blocks.
-            Using impersonatedUser As System.Security.Principal.WindowsImpersonationContext = newId.Impersonate()
+            ' The Using block reverts the impersonation and frees the identity on every exit,
+            ' including the Return statements inside the Catch blocks.
+            Using newId As New WindowsIdentity(tokenHandle), impersonatedUser As System.Security.Principal.WindowsImpersonationContext = newId.Impersonate()
                 If chkFormulas.Checked Then
                     ' The two files of a selection are copied as a pair. If the second fails, the
                     ' first may already have replaced the temp copy.
@@ -297,8 +296,7 @@ RetryMachine:
         Dim tokenHandle As New IntPtr(0)
         Try
             If LogonUser("<USERNAME>", "\", "<PASSWORD>", 9, 3, tokenHandle) Then
-                Dim newId As New WindowsIdentity(tokenHandle)
-                Using impersonatedUser As System.Security.Principal.WindowsImpersonationContext = newId.Impersonate()
+                Using newId As New WindowsIdentity(tokenHandle), impersonatedUser As System.Security.Principal.WindowsImpersonationContext = newId.Impersonate()
 
 
                     If chkFormulas.Checked Then
@@ -340,6 +338,7 @@ RetryMachine:
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
+            CloseHandle(tokenHandle)
             Return False
         End Try
 
