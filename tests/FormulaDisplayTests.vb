@@ -46,12 +46,15 @@ Public Class FormulaDisplayTests
         PutStored(EnumEditOptions.EO_Formulas)
         WELLANIX.My.MySettings.Default.SelectedSite = 1
         WELLANIX.My.MySettings.Default.SelectedGroup = 1
+        Dim intListed As Integer
         Using New Modal(Sub(f)
+                            intListed = DirectCast(f, frmFormulaSelect).lstSelect.Items.Count
                             DirectCast(f, frmFormulaSelect).lstSelect.SelectedIndex = 1
                             DirectCast(f, frmFormulaSelect).cmdSelect.PerformClick()
                         End Sub)
             WELLANIX.My.MyProject.Forms.frmMenu.mnuManageFormulas.PerformClick()
         End Using
+        Assert.Equal(128, intListed)
         Dim frm = WELLANIX.My.MyProject.Forms.frmMenu.MdiChildren.OfType(Of frmFormulaDisplay).Single
         Assert.Equal({1, 1, 2, EnumEditOptions.EO_Formulas}, {frm.bytSiteID, frm.bytGroupID, frm.bytID, frm.eEO})
         ' The menu form stays hidden behind its key check, and Mono loads no child of a hidden MDI
@@ -62,6 +65,23 @@ Public Class FormulaDisplayTests
         Assert.Equal({">>>>> Wash (Step 1)", "1.      Fill Level & Temp. (10in,120F,140F)", "2.      Fill ZoneWaters (C, H, xxxx)",
                       "3.    Step Time (03:00)", ">>>>> Drain (Step 2)", "4.    *Invalid Step Waste Drain NA*", "5.    End Of Formula"}, Rows(frm))
         frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ManageFormulasCancelledAfterAPrintedPickOpensNothing()
+        Fresh()
+        WELLANIX.My.MySettings.Default.SelectedSite = 1
+        WELLANIX.My.MySettings.Default.SelectedGroup = 1
+        Using New Modal(Sub(f)
+                            DirectCast(f, frmFormulaSelect).lstSelect.SelectedIndex = 1
+                            DirectCast(f, frmFormulaSelect).cmdSelect.PerformClick()
+                        End Sub, Modal.Click("Cancel"))
+            WELLANIX.My.MyProject.Forms.frmMenu.mnuPrintFormula.PerformClick()
+            WELLANIX.My.MyProject.Forms.frmMenu.mnuManageFormulas.PerformClick()
+        End Using
+        ' Only the report of the printed pick opened.
+        Assert.Empty(WELLANIX.My.MyProject.Forms.frmMenu.MdiChildren.OfType(Of frmFormulaDisplay))
+        WELLANIX.My.MyProject.Forms.frmMenu.MdiChildren.OfType(Of frmFormulaRpt).Single().Dispose()
     End Sub
 
     ''' <summary>Chooses chemical 2 by quantity 5.0 and chemical 5 by ratio 2.5 in frmInputChemParam and presses OK.</summary>

@@ -21,6 +21,9 @@ Public Class SetupTests
         Using m As New Modal()
             Using frm As New frmSiteManagement
                 frm.Show()
+                ' An edit to the first site, which Cancel drops though the delete is stored.
+                frm.txtZipCode.Focus()
+                frm.txtZipCode.Text = "99999"
                 frm.BindingNavigatorMoveLastItem.PerformClick()
                 frm.BindingNavigatorDeleteItem.PerformClick()
                 frm.cmdCancel.PerformClick()
@@ -28,6 +31,7 @@ Public Class SetupTests
             Assert.Empty(m.Seen)
         End Using
         Assert.Equal(0L, Scalar("SELECT count(*) FROM SiteInfo WHERE ID = 2"))
+        Assert.Equal("12345", Scalar("SELECT ZipCode FROM SiteInfo WHERE ID = 1"))
     End Sub
 
     <Fact>
@@ -79,11 +83,15 @@ Public Class SetupTests
     <Fact>
     Public Sub MachinesAddRenameDeleteStoredOnOK()
         Fresh()
-        Using New Modal(Modal.Type("10.0.0.1.1.1"), Modal.Type("Washer A"), Modal.Type("10.0.0.2.1.1"), Modal.Type("Washer B"),
-                        Modal.Type("Washer C"))
+        Using m As New Modal(Modal.Type("10.0.0.1.1.1"), Modal.Type("Washer A"), Modal.Type("10.0.0.2.1.1"), Modal.Type("Washer B"),
+                             Modal.Type("10.0.0.2.1.1"), Modal.Type("Washer D"), Modal.Click("OK"), Modal.Type("Washer C"))
             Using frm As New frmMachineMngr With {.bytSiteID = 1}
                 frm.Show()
+                ' Delete on the empty list, Rename with no machine focused and an address already listed change nothing.
+                frm.cmdDelete.PerformClick()
                 frm.cmdAdd.PerformClick()
+                frm.cmdAdd.PerformClick()
+                frm.cmdRename.PerformClick()
                 frm.cmdAdd.PerformClick()
                 Assert.Equal(2, frm.lvwMachines.Items.Count)
                 frm.lvwMachines.Items("10.0.0.1.1.1").Focused = True
@@ -93,8 +101,20 @@ Public Class SetupTests
                 Assert.Equal("Washer C", frm.lvwMachines.Items.Cast(Of ListViewItem).Single().SubItems(2).Text)
                 frm.cmdOK.PerformClick()
             End Using
+            Assert.Single(m.Seen, Function(strBox) strBox.Contains("'10.0.0.2.1.1' is already present"))
         End Using
         Assert.Equal("10.0.0.1.1.1 0 1 Washer C", Scalar("SELECT group_concat(AmsNetID || ' ' || NetID || ' ' || SiteID || ' ' || Name) FROM Machine"))
+
+        ' The 256th machine, as a sync of a full 256-line file also brings, is listed with the rest.
+        Scalar("WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i + 1 FROM n WHERE i < 254) " &
+               "INSERT INTO Machine (AmsNetID, SiteID, NetID, NAME) SELECT '10.0.1.' || i || '.1.1', 1, i, 'M' FROM n")
+        Using New Modal(Modal.Type("10.0.0.3.1.1"), Modal.Type("Washer E"))
+            Using frm As New frmMachineMngr With {.bytSiteID = 1}
+                frm.Show()
+                frm.cmdAdd.PerformClick()
+                Assert.Equal(256, frm.lvwMachines.Items.Count)
+            End Using
+        End Using
     End Sub
 
     <Fact>
@@ -138,6 +158,12 @@ Public Class SetupTests
         Assert.Equal("2 10.0.0.2.1.1", Scalar("SELECT group_concat(GroupID || ' ' || AmsNetID) FROM GroupDT"))
         Assert.Equal(1L, Scalar("SELECT count(*) FROM ParamFC WHERE GroupID = 2"))
         Assert.Equal("Chem 3", Scalar("SELECT Name FROM ParamFC_Chem WHERE GroupID = 2 AND ChemID = 3"))
+
+        ' A site with no groups: the machine type is picked with no group to take it.
+        Using frm As New frmGroupMngr With {.bytSiteID = 2}
+            frm.Show()
+            frm.cboMachineType.SelectedIndex = 1
+        End Using
     End Sub
 
     <Fact>

@@ -25,6 +25,8 @@ Friend Class frmFormulaSelect
 		strEO = IIf(eEO = modSELRENO.EnumEditOptions.EO_Formulas, "Formula", "Process")
 		
 		strGroupName = ""
+		' A form shown again starts with no pick, so Cancel does not hand back the last one.
+		bytID = 0
 		
 		modSELRENO.GetGroupName(bytGroupID, strGroupName, False)
 		
@@ -41,7 +43,8 @@ Friend Class frmFormulaSelect
 		FormulaNames = modSELRENO.GetFormulaNamesDB(bytGroupID, eEO)
 		
 		' Shows entries 1 to 128; row j displays and reads FormulaNames(j + 1), so element 0 is
-		' never listed.
+		' never listed. The designer's sample row goes first.
+		lstSelect.Items.Clear()
 		For j = 0 To 127
 			lstSelect.Items.Insert(j, j + 1 & ". " & FormulaNames(j + 1).strName)
 		Next 
@@ -58,7 +61,7 @@ Friend Class frmFormulaSelect
 	Private Sub lstSelect_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstSelect.DoubleClick
 		
 		' The number recorded is one more than the row index, so it matches the number shown in
-		' the list and the FormulaNames index. Cancel leaves bytID unchanged.
+		' the list and the FormulaNames index. Cancel leaves bytID at the 0 set in Load.
 		bytID = lstSelect.SelectedIndex + 1
 		
 		Me.Close()

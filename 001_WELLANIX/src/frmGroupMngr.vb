@@ -273,8 +273,11 @@ Friend Class frmGroupMngr
     End Sub
 
     Private Sub cboMachineType_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboMachineType.SelectedIndexChanged
-        ' The index is stored as it stands: Side Loader 0, Open Pocket 1, VOC 2.
-        ds.GroupHD.Rows.Find(cboGroup.SelectedValue).Item("MachineType") = cboMachineType.SelectedIndex
+        ' The index is stored as it stands: Side Loader 0, Open Pocket 1, VOC 2. With no group
+        ' selected there is no row to take it.
+        If cboGroup.SelectedIndex >= 0 Then
+            ds.GroupHD.Rows.Find(cboGroup.SelectedValue).Item("MachineType") = cboMachineType.SelectedIndex
+        End If
     End Sub
 
 

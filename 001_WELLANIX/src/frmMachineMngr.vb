@@ -43,6 +43,7 @@ Friend Class frmMachineMngr
 	Private Sub cmdRename_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRename.Click
 		Dim dr As DataRow
 		
+		If lvwMachines.FocusedItem Is Nothing Then Exit Sub
 		dr = dtMachines.Rows.Find(lvwMachines.FocusedItem.Name)
 		If Not dr Is Nothing Then
 			''Ask for new machine name
@@ -68,7 +69,7 @@ Friend Class frmMachineMngr
 	End Sub
 	
 	Private Sub ShowMachines()
-		Dim intIndex As Byte
+		Dim intIndex As Integer
 		Dim dr As DataRow
 		
 		lvwMachines.Items.Clear()
@@ -147,7 +148,7 @@ Friend Class frmMachineMngr
                         dr("NetID") = bIndex
                         ' A name the user already gave is kept; only a blank name gets the
                         ' default.
-                        If IsDBNull(dr("Name")) Or dr("Name") = "" Then
+                        If IsDBNull(dr("Name")) OrElse dr("Name") = "" Then
                             dr("Name") = sName
                         End If
                         dr("SiteID") = bytSiteID
@@ -194,9 +195,7 @@ FileOpenError:
             Case 55
                 strMsg = "File: " & strFileName & " Already Open," & Chr(13) & "Try again later"
                 MsgBox(strMsg, MsgBoxStyle.Critical, strMsgTitle)
-                ' For error 55, execution continues at the line after FileOpen. Every other error
-                ' leaves the sync without reading.
-                Resume Next
+                ' Like every other error, this leaves the sync without reading.
             Case 76
                 strMsg = "Location: " & strFileName & " Invalid," & Chr(13) & "Check location in Setups>Preferences"
                 MsgBox(strMsg, MsgBoxStyle.Critical, strMsgTitle)
@@ -214,6 +213,8 @@ FileOpenError:
             dtMachines.AcceptChanges()
         Catch ex As Exception
             MsgBox(Err.Description)
+            ' The form stays open with the edits, to be corrected or cancelled.
+            Exit Sub
         End Try
         'Close the form
         Me.Close()
@@ -248,7 +249,12 @@ FileOpenError:
                 ' A machine added by hand has no slot yet, so it gets NetID 0 and sorts first.
                 dr("NetID") = 0
                 dr("SiteID") = bytSiteID
-                dtMachines.Rows.Add(dr)
+                ' An address already listed is refused with the message, and the list is left as it was.
+                Try
+                    dtMachines.Rows.Add(dr)
+                Catch ex As Exception
+                    MsgBox(Err.Description)
+                End Try
                 ShowMachines()
             End If
         End If
@@ -265,6 +271,7 @@ FileOpenError:
     Private Sub CmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
         Dim dr As DataRow
 
+        If lvwMachines.FocusedItem Is Nothing Then Exit Sub
         dr = dtMachines.Rows.Find(lvwMachines.FocusedItem.Name)
         If Not dr Is Nothing Then
             dr.Delete()

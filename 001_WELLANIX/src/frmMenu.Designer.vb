@@ -170,7 +170,7 @@ Partial Class frmMenu
         'mnuPreferences
         '
         Me.mnuPreferences.Name = "mnuPreferences"
-        Me.mnuPreferences.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.P), System.Windows.Forms.Keys)
+        Me.mnuPreferences.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.R), System.Windows.Forms.Keys)
         Me.mnuPreferences.Size = New System.Drawing.Size(176, 22)
         Me.mnuPreferences.Text = "&Preferences"
         '

@@ -133,8 +133,9 @@ Public Class frmSiteManagement
         End Try
         bsSite.EndEdit()
         bsRegionHD.EndEdit()
-        ' The delete is written to the database at once, so Cancel cannot bring the site back.
-        daSite.Update(ds.SiteInfo)
+        ' The delete is written to the database at once, so Cancel cannot bring the site back;
+        ' other edits and new sites wait for OK.
+        daSite.Update(ds.SiteInfo.Select("", "", DataViewRowState.Deleted))
 
 
     End Sub
