@@ -752,7 +752,8 @@ End Function
       ' Delete all records for this formula
       strCommand = "DELETE FROM " & strType & " WHERE(GroupID = " & bytGroupID & " AND " & strType & " = " & bytID & ")"
       daFlushFormula.SelectCommand = New  SQLiteCommand(strCommand, cnSQLite)
-      ExecuteSQL(daFlushFormula)
+      ' A failed DELETE is shown by ExecuteSQL, and the old lines are kept.
+      If Not ExecuteSQL(daFlushFormula) Then MenuReady() : Exit Sub
 
       ' set DataSet
       strCommand = "SELECT * FROM " & strType & " WHERE(GroupID = " & bytGroupID & " AND " & strType & " = " & bytID & ")"
@@ -855,7 +856,7 @@ End Function
       daFlushSteps.SelectCommand = New  SQLiteCommand(strCommand, cnSQLite)
 
       ' delete all step names for this  no steps?
-      ExecuteSQL(daFlushSteps)
+      If Not ExecuteSQL(daFlushSteps) Then MenuReady() : Exit Sub
 
       ' refreash Step Name dataset
       strCommand = "SELECT * FROM " & strSQLtype & "Steps WHERE(GroupID = " & bytGroupID & " AND " & strSQLtype & " = " & bytID & ")"
@@ -910,7 +911,7 @@ End Function
       daFlushSteps.SelectCommand = New  SQLiteCommand(strCommand, cnSQLite)
 
       ' delete all step names for this  no steps?
-      ExecuteSQL(daFlushSteps)
+      If Not ExecuteSQL(daFlushSteps) Then MenuReady() : Exit Sub
 
       ' refreash Step Name dataset
       strCommand = "SELECT * FROM " & strSQLtype & "Steps WHERE(GroupID = " & bytGroupID & ")"
