@@ -19,7 +19,7 @@ Public Class frmCR_AlarmHist
     Private Const conMaxRange As Byte = 30
     Private Const conMinDate As Date = #11/16/2010#
 
-    Private Sub frmRptAlarmHist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCR_AlarmHist_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         LoadDS()
         ' The default window runs from 8 days ago to yesterday. Load does not apply the 30-day
@@ -40,10 +40,10 @@ Public Class frmCR_AlarmHist
 
     Private Sub LoadDS()
 
-        Dim qrAminData As New SQLiteDataAdapter
         Dim qrGroup As New SQLiteDataAdapter
         Dim qrGroupDT As New SQLiteDataAdapter
         Dim qrSiteInfo As New SQLiteDataAdapter
+        Dim qrMachine As New SQLiteDataAdapter
         Dim strSQL As String
 
         ' Every table is emptied first so rows from a previous load are not kept.
@@ -51,23 +51,23 @@ Public Class frmCR_AlarmHist
         strSQL = "SELECT * FROM Machine WHERE " & _
             "(AmsNetID IN (SELECT AmsNetID FROM GroupDT WHERE (GroupID = " & _
             bytGroupID & ")))"
-        qrSiteInfo.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
-        qrSiteInfo.Fill(ds.Machine)
+        qrMachine.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
+        qrMachine.Fill(ds.Machine)
 
         strSQL = "SELECT * FROM GroupHD WHERE ID = " & bytGroupID
-        qrAminData.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
-        qrAminData.Fill(ds.GroupHD)
+        qrGroup.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
+        qrGroup.Fill(ds.GroupHD)
 
         strSQL = "SELECT * FROM GroupDT WHERE (GroupID = " & bytGroupID & ")"
-        qrGroup.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
-        qrGroup.Fill(ds.GroupDT)
+        qrGroupDT.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
+        qrGroupDT.Fill(ds.GroupDT)
 
         strSQL = "SELECT * FROM AlarmDesc"
 
 
         strSQL = "SELECT * FROM SiteInfo WHERE (ID = " & bytSiteID & ")"
-        qrGroupDT.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
-        qrGroupDT.Fill(ds.SiteInfo)
+        qrSiteInfo.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
+        qrSiteInfo.Fill(ds.SiteInfo)
 
         FillAlarmHist()
 

@@ -19,7 +19,7 @@ Public Class frmCR_FormulaHist
 
     Private ds As New DS_SELRENO
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCR_FormulaHist_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         LoadDS()
 
         ' On load the range is yesterday only, and To cannot precede From.

@@ -6,13 +6,13 @@ Friend Class frmGroupMngr
 	Inherits System.Windows.Forms.Form
 
 	Private mItem As ListViewItem
-	Private daSqlCeGroupDT As New SQLiteDataAdapter
-	Private daSqlCeGroupHD As New SQLiteDataAdapter
-	Private daSqlCeMachine As New SQLiteDataAdapter
+	Private daGroupDT As New SQLiteDataAdapter
+	Private daGroupHD As New SQLiteDataAdapter
+	Private daMachine As New SQLiteDataAdapter
 	Private ds As New DS_SELRENO
 	Private drMachine, drGroupHD, drGroupDT As DataRow
-	Private cbSqlCeGroupHD As New SQLiteCommandBuilder(daSqlCeGroupHD)
-	Private cbSqlCeGroupDT As New SQLiteCommandBuilder(daSqlCeGroupDT)
+	Private cbGroupHD As New SQLiteCommandBuilder(daGroupHD)
+	Private cbGroupDT As New SQLiteCommandBuilder(daGroupDT)
 	Public bytSiteID As Byte
 	''' <summary>
 	''' Binds to the same GroupHD currency the combo uses, so cmdOK can commit the row being edited
@@ -33,10 +33,10 @@ Friend Class frmGroupMngr
 		Dim strSQL As String = "SELECT * FROM GroupHD"
 
 		' Create the command object.
-		daSqlCeGroupHD.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
+		daGroupHD.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
 
 		' Fill the GroupHD table in the DataSet with data.
-		daSqlCeGroupHD.Fill(ds.GroupHD)
+		daGroupHD.Fill(ds.GroupHD)
 
 
 		' Only this site's groups reach the combo, but every site's GroupHD rows stay loaded and
@@ -44,9 +44,9 @@ Friend Class frmGroupMngr
 		ds.GroupHD.DefaultView.RowFilter = "SiteID = " & bytSiteID
 
 		' The command builder derives these from SelectCommand, so they must come after it is set.
-		daSqlCeGroupHD.InsertCommand = cbSqlCeGroupHD.GetInsertCommand()
-		daSqlCeGroupHD.DeleteCommand = cbSqlCeGroupHD.GetDeleteCommand()
-		daSqlCeGroupHD.UpdateCommand = cbSqlCeGroupHD.GetUpdateCommand()
+		daGroupHD.InsertCommand = cbGroupHD.GetInsertCommand()
+		daGroupHD.DeleteCommand = cbGroupHD.GetDeleteCommand()
+		daGroupHD.UpdateCommand = cbGroupHD.GetUpdateCommand()
 
 
 		frmMenu.status.Text = "Loading Group Detail from Database"
@@ -55,13 +55,13 @@ Friend Class frmGroupMngr
 		strSQL = "SELECT * FROM GroupDT"
 
 		' Create the command object.
-		daSqlCeGroupDT.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
+		daGroupDT.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
 
 		' Fill the GroupDT table in the DataSet with data.
-		daSqlCeGroupDT.Fill(ds.GroupDT)
+		daGroupDT.Fill(ds.GroupDT)
 		' Only delete and insert are built, since this screen only adds and removes GroupDT rows.
-		daSqlCeGroupDT.DeleteCommand = cbSqlCeGroupDT.GetDeleteCommand()
-		daSqlCeGroupDT.InsertCommand = cbSqlCeGroupDT.GetInsertCommand()
+		daGroupDT.DeleteCommand = cbGroupDT.GetDeleteCommand()
+		daGroupDT.InsertCommand = cbGroupDT.GetInsertCommand()
 
 		frmMenu.status.Text = "Loading Machine Information from Database"
 		frmMenu.Update()
@@ -69,10 +69,10 @@ Friend Class frmGroupMngr
 		strSQL = "SELECT AmsNetID, SiteID, NetID, NAME FROM Machine"
 
 		' Create the command object.
-		daSqlCeMachine.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
+		daMachine.SelectCommand = New SQLiteCommand(strSQL, cnSQLite)
 
 		' Fill the Machine table in the DataSet with data.
-		daSqlCeMachine.Fill(ds.Machine)
+		daMachine.Fill(ds.Machine)
 
 		With lvwMachines
 			.View = View.Details
@@ -152,12 +152,12 @@ Friend Class frmGroupMngr
 		bmb.EndCurrentEdit()
 		UpdateForm()
         ' Headers are written before details that carry their GroupID.
-        daSqlCeGroupHD.Update(ds.Tables("GroupHD"))
-        daSqlCeGroupDT.Update(ds.Tables("GroupDT"))
+        daGroupHD.Update(ds.Tables("GroupHD"))
+        daGroupDT.Update(ds.Tables("GroupDT"))
         ds.AcceptChanges()
 
         'Update FC paramteres if there are no entries already
-        Dim strSQL As String
+        Dim strXferInfo As String
         Dim daTempFCparam As New SQLiteDataAdapter
         ' This walks every group in the table, not just this site's filtered view.
         For Each drGroupHD In ds.GroupHD
@@ -167,7 +167,7 @@ Friend Class frmGroupMngr
             ' ExecuteScalar gives Nothing when ParamFC has no row for the group, so defaults load
             ' only once per group.
             If daTempFCparam.SelectCommand.ExecuteScalar = Nothing Then
-                GetFC_ParamFromXML(drGroupHD.Item("ID"), strSQL, Application.StartupPath)
+                GetFC_ParamFromXML(drGroupHD.Item("ID"), strXferInfo, Application.StartupPath)
             End If
         Next
         Me.Close()

@@ -6,8 +6,8 @@ Imports System.IO
 
 Friend Class frmMachineMngr
 	Inherits System.Windows.Forms.Form
-	Dim daSqlCeMachines As New SQLiteDataAdapter
-	Dim cbSqlCeMachines As New SQLiteCommandBuilder(daSqlCeMachines)
+	Dim daMachines As New SQLiteDataAdapter
+	Dim cbMachines As New SQLiteCommandBuilder(daMachines)
 	Dim dtMachines As New DataTable
 	Dim dvMachines As DataView = dtMachines.DefaultView
 	Dim mItem As ListViewItem
@@ -20,12 +20,12 @@ Friend Class frmMachineMngr
 		
 		' Clearing first keeps a reload from duplicating rows.
 		dtMachines.Clear()
-        daSqlCeMachines.SelectCommand = New SQLiteCommand(sql, cnSQLite)
-        daSqlCeMachines.Fill(dtMachines)
+        daMachines.SelectCommand = New SQLiteCommand(sql, cnSQLite)
+        daMachines.Fill(dtMachines)
 		'Add command objects to data adapter
-		daSqlCeMachines.InsertCommand = cbSqlCeMachines.GetInsertCommand
-		daSqlCeMachines.DeleteCommand = cbSqlCeMachines.GetDeleteCommand
-		daSqlCeMachines.UpdateCommand = cbSqlCeMachines.GetUpdateCommand
+		daMachines.InsertCommand = cbMachines.GetInsertCommand
+		daMachines.DeleteCommand = cbMachines.GetDeleteCommand
+		daMachines.UpdateCommand = cbMachines.GetUpdateCommand
 		''Set primary key
 		dtMachines.PrimaryKey = New DataColumn() {dtMachines.Columns("AmsNetID")}
 		lvwMachines.View = System.Windows.Forms.View.Details
@@ -209,7 +209,7 @@ FileOpenError:
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click
         Try
             ' Edits reach the database only here; Cancel leaves them unsaved.
-            daSqlCeMachines.Update(dtMachines)
+            daMachines.Update(dtMachines)
             dtMachines.AcceptChanges()
         Catch ex As Exception
             MsgBox(Err.Description)

@@ -108,10 +108,10 @@ Friend Class frmMenu
         bsGroupDT.DataSource = bsGroup
         bsGroupDT.DataMember = "GroupHD_GroupDT"
 
-        Dim strCW As String = ""
+        Dim strTitle As String = ""
         ' bytSiteID still holds its default of 0 here. Group machines are loaded only when a group
         ' is returned.
-        If GetGroupID(bytSiteID, bytGroupID, strCW, True) = True Then
+        If GetGroupID(bytSiteID, bytGroupID, strTitle, True) = True Then
             dtGroupMachines.Clear()
             GetGroupMachines(bytGroupID, daGroupMachine, dtGroupMachines)
         End If
@@ -306,13 +306,13 @@ Friend Class frmMenu
                 frmFormulaSelect.BringToFront()
                 bytID = frmFormulaSelect.bytID
                 If bytID > 0 Then
-                    Dim frmFormulaDispay As frmFormulaRpt
-                    frmFormulaDispay = New frmFormulaRpt()
-                    frmFormulaDispay.bytGroupID = bytGroupID
-                    frmFormulaDispay.bytSiteID = bytSiteID
-                    frmFormulaDispay.bytID = bytID
-                    frmFormulaDispay.MdiParent = Me
-                    frmFormulaDispay.Show()
+                    Dim frmReport As frmFormulaRpt
+                    frmReport = New frmFormulaRpt()
+                    frmReport.bytGroupID = bytGroupID
+                    frmReport.bytSiteID = bytSiteID
+                    frmReport.bytID = bytID
+                    frmReport.MdiParent = Me
+                    frmReport.Show()
                 End If
             End If
         End If

@@ -14,14 +14,14 @@ Public Class frmParam
     Dim stGroupHD As modSELRENO.ST_GroupHD
 
     Private Sub FrmParam_Load(sender As Object, e As EventArgs) Handles MyBase.Load
-        Dim bolReadOnly As Boolean
-        Dim strDevice As String = ""
+        Dim bSilent As Boolean
+        Dim strTitle As String = ""
         Dim bolFound As Boolean
         Dim uiChemLoop As UInt16
 
         ' And, not AndAlso, so GetGroupHD is called even when GetGroupID returns False. The
         ' combined result is still False if either lookup fails.
-        bolFound = modSELRENO.GetGroupID(bytSiteID, bytGroupID, strDevice, bolReadOnly)
+        bolFound = modSELRENO.GetGroupID(bytSiteID, bytGroupID, strTitle, bSilent)
         bolFound = bolFound And modSELRENO.GetGroupHD(bytGroupID, stGroupHD, False)
         ' Closing here stops the form from showing and leaves every field unfilled. Nothing is
         ' written to the database.

@@ -23,7 +23,7 @@ Public Class frmRegionMaint
         ValidateChildren()
     End Sub
 
-    Private Sub frmTerritory_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub frmRegionMaint_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim SelectCMD As String = "SELECT * From RegionHD"
         daRegionHD.SelectCommand = New SQLiteCommand(SelectCMD, cnSQLite)
         daRegionHD.Fill(ds.RegionHD)

@@ -58,48 +58,48 @@ Module modFormat
     End Function
     Public Function ShrtToTwinCAT_Time(ByRef intInput As Short) As String
         Dim sTime As String
-        Dim strSeconds, strMins As Short
+        Dim intSeconds As Short
         Dim intMins As Short
         sTime = Trim(CStr(intInput))
         If Len(sTime) < 3 Then
             intMins = 0
-            strSeconds = sTime
+            intSeconds = sTime
         Else
             intMins = Mid(sTime, 1, Len(sTime) - 2)
-            strSeconds = Mid(sTime, Len(sTime) - 1, 2)
+            intSeconds = Mid(sTime, Len(sTime) - 1, 2)
         End If
         ' The seconds part is at most two digits (99), so one carry of 60 is enough: 90 gives
         ' "T#1m30s".
-        If strSeconds > 59 Then
+        If intSeconds > 59 Then
             intMins = intMins + 1
-            strSeconds = strSeconds - 60
+            intSeconds = intSeconds - 60
         End If
         sTime = "T#"
-        If intMins = 0 And strSeconds = 0 Then
+        If intMins = 0 And intSeconds = 0 Then
             sTime = sTime & "0s"
         Else
             If intMins > 0 Then sTime = sTime & intMins & "m"
-            If strSeconds > 0 Then sTime = sTime & strSeconds & "s"
+            If intSeconds > 0 Then sTime = sTime & intSeconds & "s"
         End If
         ShrtToTwinCAT_Time = sTime
     End Function
     Public Function ShrtToTwinCAT_TimeSpan(ByRef intInput As Short) As String
         Dim sTime As String
-        Dim strSeconds, strMins As Short
+        Dim intSeconds As Short
         Dim intMins As Short
         sTime = Trim(CStr(intInput))
         If Len(sTime) < 3 Then
             intMins = 0
-            strSeconds = sTime
+            intSeconds = sTime
         Else
             intMins = Mid(sTime, 1, Len(sTime) - 2)
-            strSeconds = Mid(sTime, Len(sTime) - 1, 2)
+            intSeconds = Mid(sTime, Len(sTime) - 1, 2)
         End If
-        If strSeconds > 59 Then
+        If intSeconds > 59 Then
             intMins = intMins + 1
-            strSeconds = strSeconds - 60
+            intSeconds = intSeconds - 60
         End If
-        If intMins = 0 And strSeconds = 0 Then
+        If intMins = 0 And intSeconds = 0 Then
             ShrtToTwinCAT_TimeSpan = "00:00:00"
         Else
             If intMins > 0 Then
@@ -108,8 +108,8 @@ Module modFormat
             Else
                 ShrtToTwinCAT_TimeSpan = "00:00:"
             End If
-            If strSeconds > 0 Then
-                ShrtToTwinCAT_TimeSpan = ShrtToTwinCAT_TimeSpan & CStr(strSeconds).PadLeft(2, "0")
+            If intSeconds > 0 Then
+                ShrtToTwinCAT_TimeSpan = ShrtToTwinCAT_TimeSpan & CStr(intSeconds).PadLeft(2, "0")
             Else
                 ShrtToTwinCAT_TimeSpan = ShrtToTwinCAT_TimeSpan & "00"
             End If

@@ -356,10 +356,10 @@ Module modSELRENO
 ''' foreign key enforcement is on for cnSQLite. Errors are shown by ExecuteSQL, and the result is
 ''' then False.
 ''' </summary>
-Public Function RemoveGroup(ByVal bytGruopID As Byte) As Boolean
+Public Function RemoveGroup(ByVal bytGroupID As Byte) As Boolean
    Dim da As SQLiteDataAdapter = New SQLiteDataAdapter
 
-   da.SelectCommand = New SQLiteCommand("Delete FROM GroupHD WHERE(ID = " & bytGruopID & ")", cnSQLite)
+   da.SelectCommand = New SQLiteCommand("Delete FROM GroupHD WHERE(ID = " & bytGroupID & ")", cnSQLite)
    RemoveGroup = ExecuteSQL(da)
 End Function
 

@@ -241,10 +241,10 @@ L0:
         CreateParamFC_FillTable()
         CreateParamFC_DrainTable()
 
-        Dim strExtractMinWidth As String = ""
+        Dim strXferInfo As String = ""
 
         ' Group 1 matches the SelectedGroup of 1 set for a new database.
-        GetFC_ParamFromXML(1, strExtractMinWidth, Application.StartupPath)
+        GetFC_ParamFromXML(1, strXferInfo, Application.StartupPath)
 
         MenuReady()
     End Sub

@@ -411,7 +411,7 @@ Partial Module modSELRENO_CW
         Dim FormulaStep(128, 64) As ST_FormulaStep
         Dim strFileName As String
         Dim bytGroupID As Byte
-        Dim bytMaxProcID As Byte
+        Dim bytSiteID As Byte
         Dim dblUnixTime As Double
         Dim EditOptions As String
 
@@ -419,7 +419,7 @@ Partial Module modSELRENO_CW
 
         ' When no group is chosen, the function returns its default False and strXferInfo is left
         ' unchanged.
-        If GetGroupID(bytMaxProcID, bytGroupID, "Transfer Utility", False) Then
+        If GetGroupID(bytSiteID, bytGroupID, "Transfer Utility", False) Then
             ' These calls replace the arrays dimensioned above. They run outside the Try, so a
             ' load error reaches the caller with no message box. The loops below index up to 128,
             ' 255 and 64, so each returned array needs at least those bounds.

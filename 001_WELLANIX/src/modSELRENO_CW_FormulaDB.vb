@@ -37,7 +37,7 @@ Partial Module modSELRENO_CW
         ' The builder reads daSlave's SelectCommand, so GetInsertCommand can only be called after
         ' that command is set below.
         Dim cb As New SQLite.SQLiteCommandBuilder(daSlave)
-        Dim s As String
+        Dim strSQL As String
 
         Dim strType As String
 
@@ -52,15 +52,15 @@ Partial Module modSELRENO_CW
         frmMenu.Update()
 
         ' DELETE FORMULA OR PROCESS HEADER FROM DATABASE
-        s = "DELETE FROM " & strType & "HD WHERE GroupID = " & bytGroupID & " AND " & strType & " = @ID"
-        daMaster.SelectCommand = New SQLite.SQLiteCommand(s, modSELRENO_CW.cnSQLite)
+        strSQL = "DELETE FROM " & strType & "HD WHERE GroupID = " & bytGroupID & " AND " & strType & " = @ID"
+        daMaster.SelectCommand = New SQLite.SQLiteCommand(strSQL, modSELRENO_CW.cnSQLite)
         daMaster.SelectCommand.Parameters.AddWithValue("@ID", bytID)
         ExecuteSQL(daMaster)
 
         ' The header was just deleted, so this select returns no rows. It is run only so that
         ' dtMaster gets the table's columns and the builder can derive the insert.
-        s = "SELECT * FROM " & strType & "HD WHERE GroupID = " & bytGroupID & " AND " & strType & " = @ID"
-        daSlave.SelectCommand = New SQLite.SQLiteCommand(s, modSELRENO_CW.cnSQLite)
+        strSQL = "SELECT * FROM " & strType & "HD WHERE GroupID = " & bytGroupID & " AND " & strType & " = @ID"
+        daSlave.SelectCommand = New SQLite.SQLiteCommand(strSQL, modSELRENO_CW.cnSQLite)
         daSlave.SelectCommand.Parameters.AddWithValue("@ID", bytID)
         dtMaster.Clear()
         daSlave.Fill(dtMaster)
@@ -223,48 +223,49 @@ Partial Module modSELRENO_CW
 
         Dim dt As New DataTable
         Dim da As New SQLite.SQLiteDataAdapter
-        Dim s As String
+        Dim strSQL As String
         Dim drSlave As DataRow
         Dim bytFoProID As Byte
         ' This gives 129 slots, 0 to 128, indexed directly by ID; for example, formula 5 goes to
-        ' a(5). Slot 0 and IDs with no row keep default values, with Nothing for the strings.
-        Dim a(128) As ST_FormulaHD
+        ' stFormulaHDs(5). Slot 0 and IDs with no row keep default values, with Nothing for the
+        ' strings.
+        Dim stFormulaHDs(128) As ST_FormulaHD
 
-        Dim eFoPr As String
+        Dim strType As String
 
 
         ' ESTABLISH TABLE TYPE
-        eFoPr = IIf(eEO = EnumEditOptions.EO_Formulas, "Formula", "Process")
+        strType = IIf(eEO = EnumEditOptions.EO_Formulas, "Formula", "Process")
 
         ' UPDATE STATUS MESSAGE
-        frmMenu.status.Text = "Loading " & eFoPr & " Headers from Database"
+        frmMenu.status.Text = "Loading " & strType & " Headers from Database"
         frmMenu.Update()
 
         ' SELECT ALL RECORDS FROM FORMULA OR PROCESS HEADER TABLE
-        s = "SELECT * From " & eFoPr & "HD WHERE(GroupID = " & bytGroupID & ")"
+        strSQL = "SELECT * From " & strType & "HD WHERE(GroupID = " & bytGroupID & ")"
 
         dt.Clear()
-        da.SelectCommand = New SQLite.SQLiteCommand(s, cnSQLite)
+        da.SelectCommand = New SQLite.SQLiteCommand(strSQL, cnSQLite)
         da.Fill(dt)
 
         ' READ FORMULA OR PROCESS NAMES AND SOME HEADER INFORMATION
         For Each drSlave In dt.Rows
             ' The range check keeps the index inside the array and the Byte assignment from
             ' overflowing. Rows with ID 0 or above 128 are skipped.
-            If drSlave(eFoPr) > 0 And drSlave(eFoPr) <= CByte(128) Then
-                bytFoProID = drSlave(eFoPr)   ' READ FORMULA OR PROCESS ID NUMBER
-                a(bytFoProID).strName = drSlave("Name")
-                a(bytFoProID).MaxCleanWeight = drSlave("MaxCleanWeight")
-                a(bytFoProID).FinishingData.DryerFormula = drSlave("DryerFormula")
-                a(bytFoProID).Notes = drSlave("Notes")
-                a(bytFoProID).TimeStamp = drSlave("TimeStamp")
-                a(bytFoProID).WetOutRatio = drSlave("WetOutRatio")
-                a(bytFoProID).SoilFactor = drSlave("SoilFactor")
-                a(bytFoProID).ExtractedWaterRetention = drSlave("ExtractedWaterRetention")
+            If drSlave(strType) > 0 And drSlave(strType) <= CByte(128) Then
+                bytFoProID = drSlave(strType)   ' READ FORMULA OR PROCESS ID NUMBER
+                stFormulaHDs(bytFoProID).strName = drSlave("Name")
+                stFormulaHDs(bytFoProID).MaxCleanWeight = drSlave("MaxCleanWeight")
+                stFormulaHDs(bytFoProID).FinishingData.DryerFormula = drSlave("DryerFormula")
+                stFormulaHDs(bytFoProID).Notes = drSlave("Notes")
+                stFormulaHDs(bytFoProID).TimeStamp = drSlave("TimeStamp")
+                stFormulaHDs(bytFoProID).WetOutRatio = drSlave("WetOutRatio")
+                stFormulaHDs(bytFoProID).SoilFactor = drSlave("SoilFactor")
+                stFormulaHDs(bytFoProID).ExtractedWaterRetention = drSlave("ExtractedWaterRetention")
             End If
         Next
 
-        GetFormulaProcHDsDB = a
+        GetFormulaProcHDsDB = stFormulaHDs
 
         MenuReady()
 
@@ -278,20 +279,20 @@ Partial Module modSELRENO_CW
         Dim dt As New DataTable
         Dim da As New SQLite.SQLiteDataAdapter
         Dim drSlave As DataRow
-        Dim s As String
-        Dim a(128, 255) As ST_Formula
+        Dim strSQL As String
+        Dim stFormulas(128, 255) As ST_Formula
         Dim bytFoProID As Byte
         Dim bytLine As Byte
 
-        Dim eFoPr As String
+        Dim strType As String
 
 
         ' ESTABLISH TABLE TYPE
-        eFoPr = IIf(eEO = EnumEditOptions.EO_Formulas, "Formula", "Process")
+        strType = IIf(eEO = EnumEditOptions.EO_Formulas, "Formula", "Process")
 
         ' SELECT ALL RECORDS FROM OPEN FORMULA OR PROCESS TABLE
-        s = "SELECT * From " & eFoPr & " WHERE(GroupID = " & bytGroupID & ")"
-        da.SelectCommand = New SQLite.SQLiteCommand(s, cnSQLite)
+        strSQL = "SELECT * From " & strType & " WHERE(GroupID = " & bytGroupID & ")"
+        da.SelectCommand = New SQLite.SQLiteCommand(strSQL, cnSQLite)
         dt.Clear()
         da.Fill(dt)
 
@@ -300,20 +301,20 @@ Partial Module modSELRENO_CW
         frmMenu.Update()
 
         For Each drSlave In dt.Rows
-            If drSlave(eFoPr) > 0 And drSlave(eFoPr) <= CByte(128) Then
-                bytFoProID = drSlave(eFoPr)
+            If drSlave(strType) > 0 And drSlave(strType) <= CByte(128) Then
+                bytFoProID = drSlave(strType)
                 If drSlave("Line") > 0 And drSlave("Line") <= CByte(255) Then
                     bytLine = drSlave("Line")
-                    a(bytFoProID, bytLine).eInst = drSlave("Instruction")
-                    a(bytFoProID, bytLine).intParam1 = drSlave("Param1")
-                    a(bytFoProID, bytLine).intParam2 = drSlave("Param2")
-                    a(bytFoProID, bytLine).intParam3 = drSlave("Param3")
+                    stFormulas(bytFoProID, bytLine).eInst = drSlave("Instruction")
+                    stFormulas(bytFoProID, bytLine).intParam1 = drSlave("Param1")
+                    stFormulas(bytFoProID, bytLine).intParam2 = drSlave("Param2")
+                    stFormulas(bytFoProID, bytLine).intParam3 = drSlave("Param3")
                 End If
             End If
         Next
 
         dt.Clear()
-        GetFormulasDB = a
+        GetFormulasDB = stFormulas
 
         MenuReady()
 
@@ -327,45 +328,45 @@ Partial Module modSELRENO_CW
         Dim da As New SQLite.SQLiteDataAdapter
         ' There are 129 x 65 entries, indexed by ID and step 0 to 64. Step 0 and steps above 64
         ' are never filled.
-        Dim a(128, 64) As ST_FormulaStep
-        Dim s As String
+        Dim stSteps(128, 64) As ST_FormulaStep
+        Dim strSQL As String
         Dim bytFoProID As Byte
         Dim drSlave As DataRow
         Dim bytStep As Byte
 
-        Dim eFoPr As String
+        Dim strType As String
 
 
         ' ESTABLISH TABLE TYPE
-        eFoPr = IIf(eEO = EnumEditOptions.EO_Formulas, "Formula", "Process")
+        strType = IIf(eEO = EnumEditOptions.EO_Formulas, "Formula", "Process")
 
         ' UPDATE STATUS MESSAGE
-        frmMenu.status.Text = "Loading " & eFoPr & " Step Names from Database"
+        frmMenu.status.Text = "Loading " & strType & " Step Names from Database"
         frmMenu.Update()
 
         ' SELECT STEP NAME RECORDS FOR ALL FORMULAS OR PROCESSES
-        s = "SELECT * From " & eFoPr & "Steps WHERE(GroupID = " & bytGroupID & ")"
+        strSQL = "SELECT * From " & strType & "Steps WHERE(GroupID = " & bytGroupID & ")"
 
         dt.Clear()
-        da.SelectCommand = New SQLite.SQLiteCommand(s, cnSQLite)
+        da.SelectCommand = New SQLite.SQLiteCommand(strSQL, cnSQLite)
         da.Fill(dt)
 
 
         ' READ STEP NAMES FOR ALL FORMULAS OR PROCESSES
         For Each drSlave In dt.Rows
-            If drSlave(eFoPr) > 0 And drSlave(eFoPr) <= CByte(128) Then
-                bytFoProID = drSlave(eFoPr)
+            If drSlave(strType) > 0 And drSlave(strType) <= CByte(128) Then
+                bytFoProID = drSlave(strType)
                 ' Steps outside 1 to 64 are skipped so the index stays within the array and the
                 ' Byte.
                 If drSlave("Step") > 0 And drSlave("Step") <= CByte(64) Then
                     bytStep = drSlave("Step")
-                    a(bytFoProID, bytStep).strName = drSlave("Name")
+                    stSteps(bytFoProID, bytStep).strName = drSlave("Name")
                 End If
             End If
         Next
 
         dt.Clear()
-        GetFormulasStepsDB = a
+        GetFormulasStepsDB = stSteps
 
         MenuReady()
 

@@ -15,10 +15,10 @@ Partial Module modSELRENO_CW
     As Boolean
 
         Dim XMLReader As System.Xml.XmlReader
-        Dim FilestrFC_Param As String = "CW_01_FC.xml"
+        Dim strFileName As String = "CW_01_FC.xml"
         ' FilePath is joined with a single backslash, so "E:\Backup" gives
         ' "E:\Backup\CW_01_FC.xml".
-        Dim filestr As String = FilePath & "\" & FilestrFC_Param
+        Dim strFilePath As String = FilePath & "\" & strFileName
         Dim structFC_Param As New ST_ParamFC
 
         Dim bytChemSlot As Byte
@@ -37,11 +37,11 @@ Partial Module modSELRENO_CW
             ' With XmlResolver set to Nothing, no external DTD or entity is fetched while the file
             ' is read. Exceptions from Read or from the Convert calls below are caught further
             ' down, where the file is closed and False is returned.
-            XMLReader = New System.Xml.XmlTextReader(filestr) With {.XmlResolver = Nothing}
+            XMLReader = New System.Xml.XmlTextReader(strFilePath) With {.XmlResolver = Nothing}
 
         Catch ex As Exception
 
-            MsgBox("Unable to Open" & filestr, MsgBoxStyle.Critical, "Get Formula Control Parameters From XML")
+            MsgBox("Unable to Open" & strFilePath, MsgBoxStyle.Critical, "Get Formula Control Parameters From XML")
             Return False
 
         End Try

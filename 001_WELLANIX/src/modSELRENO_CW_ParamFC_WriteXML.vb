@@ -8,12 +8,12 @@ Partial Module modSELRENO_CW
     ''' or failure line to strXferInfo whenever the group was found.
     ''' </summary>
     Function CreateParamFC(ByRef strXferInfo As String, ByVal FilePath As String) As Boolean
-        Dim bySys As Byte
-        Dim byCategory As Byte
+        Dim bytSiteID As Byte
+        Dim bytGroupID As Byte
         Dim success As Boolean
 
-        Dim gr_name As String = "Transfer Utility"
-        Dim backUp As Boolean = False
+        Dim strTitle As String = "Transfer Utility"
+        Dim bSilent As Boolean = False
         Dim fcParams As ST_ParamFC
         Dim fileName As String
         Dim i As Integer
@@ -22,8 +22,8 @@ Partial Module modSELRENO_CW
         success = False
         ' If the group lookup fails, no file is written, strXferInfo is left unchanged and False
         ' is returned.
-        If GetGroupID(bySys, byCategory, gr_name, backUp) = True Then
-            fcParams = GetParamFC_DB(byCategory)
+        If GetGroupID(bytSiteID, bytGroupID, strTitle, bSilent) = True Then
+            fcParams = GetParamFC_DB(bytGroupID)
             Try
                 If Not System.IO.Directory.Exists(FilePath) Then
                     ' Create new directory 
