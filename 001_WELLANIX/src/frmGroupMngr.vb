@@ -20,7 +20,6 @@ Friend Class frmGroupMngr
 	''' </summary>
 	Private bmb As BindingManagerBase = BindingContext(ds.GroupHD)
     Private daNonQuerry As New SQLiteDataAdapter
-	Private test As String
     Private FormLoaded As Boolean
 
 	Private Sub frmGroupMngr_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
@@ -137,7 +136,7 @@ Friend Class frmGroupMngr
 		If Len(frmInputName.strName) > 0 Then
 			drGroupHD.Item("Name") = frmInputName.strName
             drGroupHD.Item("Metric") = False
-            drGroupHD.Item("SiteID") = CByte(bytSiteID)
+            drGroupHD.Item("SiteID") = bytSiteID
             ' Type 0 is the first entry of cboMachineType.
             drGroupHD.Item("MachineType") = 0
             ds.Tables("GroupHD").Rows.Add(drGroupHD)
@@ -177,8 +176,7 @@ Friend Class frmGroupMngr
     Private Sub cmdRemoveMachine_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdRemoveMachine.Click
         If lvwMachines.FocusedItem Is Nothing Then Exit Sub
         ' SubItems(2) is the GroupDT ID, not the machine ID.
-        test = lvwMachines.FocusedItem.SubItems(2).Text
-        drGroupDT = ds.Tables("GroupDT").Rows.Find(test)
+        drGroupDT = ds.Tables("GroupDT").Rows.Find(lvwMachines.FocusedItem.SubItems(2).Text)
         If Not drGroupDT Is Nothing Then
             drGroupDT.Delete()
             UpdateForm()

@@ -6,7 +6,6 @@ Public Class frmImportExportUtility
     Private strXferCaption As String
 
     Private Sub CmdBegin_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdBegin.Click
-        Dim strA As String
 
         ' The group is looked up again on each click; without one, nothing is imported.
         If Not GetGroupID(bytSiteID, bytGroupID, Me.Text, False) Then Exit Sub
@@ -15,7 +14,7 @@ Public Class frmImportExportUtility
         ' Cleared so the result message shows only this run's import text.
         strXferInfo = ""
 
-        strA = "Import From USB" : strXferCaption = strA
+        strXferCaption = "Import From USB"
         ' An empty USB drive setting stops the import before any confirmation.
         If Len(My.Settings.USB_Drive) > 0 Then
             If MsgBox("This will over-write existing information in LaundryComm Database" & Chr(13) & "Continue?", MsgBoxStyle.YesNo, "Confirm Download") = MsgBoxResult.Yes Then

@@ -101,13 +101,10 @@ Friend Class frmPreferences
     '---------------------------------------------------------------------------------------
     '
     Private Sub txtNetID_Validating(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs) Handles txtNetID.Validating
-        ' Cancel is never set, so leaving the box is never blocked; invalid text becomes "0".
-        Dim Cancel As Boolean = eventArgs.Cancel
-        If Not F_InputValid(E_InputTypes.IT_Numeric, CStr(txtNetID.Text)) = True Then
-            txtNetID.Text = CStr(0)
+        ' Leaving the box is never blocked; invalid text becomes "0".
+        If Not F_InputValid(E_InputTypes.IT_Numeric, txtNetID.Text) = True Then
+            txtNetID.Text = "0"
         End If
-        eventArgs.Cancel = Cancel
-        Exit Sub
     End Sub
     '---------------------------------------------------------------------------------------
     ' Procedure : cmdCancel_Click

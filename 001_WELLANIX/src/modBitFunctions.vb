@@ -10,7 +10,7 @@ Module modBitFunctions
         Dim IntMask As Short = 2 ^ intBit 'create mask
         ' The comparison gives a Boolean, and storing it in a Short turns True into -1 and False
         ' into 0.
-        ExamineBit = CShort(intByte And IntMask) > 0 'determine if Mask is turned on
+        ExamineBit = (intByte And IntMask) > 0 'determine if Mask is turned on
     End Function
 
 
@@ -19,7 +19,7 @@ Module modBitFunctions
 
         Dim IntMask As Short = 2 ^ intBit 'create mask
         ' Not on the Short mask keeps every other bit, including the upper byte.
-        intByte = CShort(intByte And Not IntMask) 'Clear the bit
+        intByte = intByte And Not IntMask 'Clear the bit
     End Sub
 
 
@@ -27,7 +27,7 @@ Module modBitFunctions
     Public Sub SetBit(ByRef intByte As Short, ByRef intBit As Short)
 
         Dim IntMask As Short = 2 ^ intBit 'create mask
-        intByte = CShort(intByte Or IntMask) 'Set the bit
+        intByte = intByte Or IntMask 'Set the bit
     End Sub
 
 
@@ -35,7 +35,7 @@ Module modBitFunctions
     Public Sub ToggleBit(ByRef intByte As Short, ByRef intBit As Short)
 
         Dim IntMask As Short = 2 ^ intBit 'create mask
-        intByte = CShort(intByte Xor IntMask) 'Toggle the bit
+        intByte = intByte Xor IntMask 'Toggle the bit
     End Sub
 
 
@@ -66,9 +66,9 @@ Module modBitFunctions
                 If (bytTempSingleByte And bytPwrOfTwo) > 0 Then
                     ' Bit n of byte k goes to index 8*k + n; for example, byt1 bit 2 goes to index
                     ' 10.
-                    bytArrOfBits(8 * bytCntr0 + bytCntr1) = CByte(1)
+                    bytArrOfBits(8 * bytCntr0 + bytCntr1) = 1
                 Else
-                    bytArrOfBits(8 * bytCntr0 + bytCntr1) = CByte(0)
+                    bytArrOfBits(8 * bytCntr0 + bytCntr1) = 0
                 End If
 
             Next
@@ -136,11 +136,11 @@ Module modBitFunctions
                 If bytArrOfBits(8 * bytCntr1 + bytCntr2) > 0 Then
                     bytTempPwrOfTwo = CByte(2 ^ bytCntr2)
                 Else
-                    bytTempPwrOfTwo = CByte(0)
+                    bytTempPwrOfTwo = 0
                 End If
 
                 ' The new array starts at zero, so the Or only adds bits.
-                bytArrOfByts(bytCntr1) = CByte(bytArrOfByts(bytCntr1) Or bytTempPwrOfTwo)
+                bytArrOfByts(bytCntr1) = bytArrOfByts(bytCntr1) Or bytTempPwrOfTwo
 
 
             Next

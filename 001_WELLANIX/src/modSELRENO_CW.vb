@@ -112,7 +112,7 @@ Partial Module modSELRENO_CW
             Try
                 cnSQLite.Open()
             Catch ex As Exception
-                Dim X As Integer = MsgBox("Error Opening Database" & vbNewLine & ex.Message)
+                MsgBox("Error Opening Database" & vbNewLine & ex.Message)
                 End
             End Try
 
@@ -135,7 +135,7 @@ Partial Module modSELRENO_CW
                         ' remembered.
                         My.Settings.DB_Loc = strFilePath
                     Catch ex As Exception
-                        Dim X As Integer = MsgBox("Error Opening Database" & vbNewLine & ex.Message)
+                        MsgBox("Error Opening Database" & vbNewLine & ex.Message)
                         End
                     End Try
 
@@ -149,7 +149,7 @@ Partial Module modSELRENO_CW
                         My.Settings.DB_Loc = strFilePath
 
                     Catch ex As Exception
-                        Dim X As Integer = MsgBox("Error Opening Database" & vbNewLine & ex.Message)
+                        MsgBox("Error Opening Database" & vbNewLine & ex.Message)
                         End
                     End Try
 
