@@ -60,14 +60,14 @@ Friend Class frmFormulaDisplay
 
         bytStepNo = 1
         AddStepRow(bytStepNo, 1)
-        For u16Count = 1 To 255
+        For u16Count = 1 To conMaxInst
             AddRow((u16Count.ToString & ".").PadRight(6) & TranslateInst(bytGroupID, stFormulas(u16Count), stGroupHD.Metric, stParamFC, u16MaxSoilWt, stGroupHD.MachineType), u16Count, False)
             If stFormulas(u16Count).eInst = E_INSTRUCTIONS.INST_EOF Then
                 Exit For
             End If
             If stFormulas(u16Count).eInst = E_INSTRUCTIONS.INST_STEP_TIME Or
                (stGroupHD.MachineType = E_MACHINE_TYPES.MT_VOC And stFormulas(u16Count).eInst = E_INSTRUCTIONS.INST_VOC_STRIP) Then
-                If bytStepNo < 64 Then
+                If bytStepNo < conMaxSteps Then
                     bytStepNo += 1
                     AddStepRow(bytStepNo, u16Count + 1)
                 End If
@@ -111,7 +111,7 @@ Friend Class frmFormulaDisplay
         frmChem.ShowDialog()
         If frmChem.Submit Then
             ' One line a chosen chemical, in channel order, each before the selected line.
-            For i = 1 To 16
+            For i = 1 To conMaxChemicals
                 If frmChem.ChemicalSelected(i) Then
                     If Not ShiftInst(1, u16Line, stFormulas) Then Exit For
                     stChem = New ST_Formula
@@ -145,7 +145,7 @@ Friend Class frmFormulaDisplay
             frmFill.ZoneWaterInst.eInst = E_INSTRUCTIONS.INST_ZONE_WATERS
         End If
         frmFill.ShowDialog()
-        If frmFill.Submit AndAlso (bEdit OrElse (u16Line < 255 AndAlso ShiftInst(2, u16Line, stFormulas))) Then
+        If frmFill.Submit AndAlso (bEdit OrElse (u16Line < conMaxInst AndAlso ShiftInst(2, u16Line, stFormulas))) Then
             stFormulas(u16Line) = frmFill.LvlTempInst
             stFormulas(u16Line + 1) = frmFill.ZoneWaterInst
             CheckForEOF(stFormulas)

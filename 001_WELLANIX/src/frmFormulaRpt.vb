@@ -33,7 +33,7 @@ Public Class frmFormulaRpt
         Dim adFormulaHD As New SQLiteDataAdapter
         Dim adSiteInfo As New SQLiteDataAdapter
 
-        Dim stFormulas(255) As ST_Formula                                            'Formula instructions
+        Dim stFormulas(conMaxInst) As ST_Formula                                     'Formula instructions
         Dim stFormulaProcHD As ST_FormulaHD                                          'Formula procedure header
         Dim stFormulaProcDT(255) As ST_FormulaStep
         Dim dwFormulaRow As DataRow
@@ -102,7 +102,7 @@ Public Class frmFormulaRpt
 
         ' Instruction slots 1 to 255 are listed in order, and slot 0 is never read. The listing
         ' stops at the end-of-formula instruction, or after slot 255 if there is none.
-        For u16Count = 1 To 255
+        For u16Count = 1 To conMaxInst
 
             dwFormulaRow = dsFormulaRpt.FormulaRptDT.NewRow
 
@@ -127,7 +127,7 @@ Public Class frmFormulaRpt
                 dwFormulaRow = dsFormulaRpt.FormulaRptDT.NewRow
                 ' Step headings stop at step 64. Later step-ending instructions still print but
                 ' get no heading, and the row made above is never added.
-                If bytStepNo < 64 Then
+                If bytStepNo < conMaxSteps Then
                     bytStepNo += 1
                     If Len(stFormulaProcDT(bytStepNo).strName) > 0 Then
                         dwFormulaRow("Line") = ">>>>>"

@@ -45,7 +45,7 @@ Friend Class frmFormulaSelect
 		' Shows entries 1 to 128; row j displays and reads FormulaNames(j + 1), so element 0 is
 		' never listed. The designer's sample row goes first.
 		lstSelect.Items.Clear()
-		For j = 0 To 127
+		For j = 0 To conMaxFormulas - 1
 			lstSelect.Items.Insert(j, j + 1 & ". " & FormulaNames(j + 1).strName)
 		Next 
 		

@@ -8,13 +8,13 @@ Friend Class frmInputChemParam
     ''' <summary>
     ''' Sized 0 to 16; only indices 1 to 8 are filled by OK and index 0 is never used here.
     ''' </summary>
-    Public ChemicalSelected(16) As Boolean
+    Public ChemicalSelected(conMaxChemicals) As Boolean
     ''' <summary>
     ''' Holds the combo index: 0 for Quantity, 1 for Ratio, following the item order set in the
     ''' designer; reordering the items changes what is stored.
     ''' </summary>
-    Public ChemicalInstType(16) As Byte
-    Public ChemicalParam(16) As UShort
+    Public ChemicalInstType(conMaxChemicals) As Byte
+    Public ChemicalParam(conMaxChemicals) As UShort
     ''' <summary>
     ''' True only after OK; cmdOK sets no DialogResult, so callers read this flag rather than the
     ''' dialog result to tell OK from cancel.
@@ -29,7 +29,7 @@ Friend Class frmInputChemParam
     Private Sub CmdCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
         Dim i As Integer
         'loop through and set all to false
-        For i = 1 To 16
+        For i = 1 To conMaxChemicals
             Me.ChemicalSelected(i) = False
         Next i
         'unflag submit

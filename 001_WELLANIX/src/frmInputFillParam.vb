@@ -84,8 +84,8 @@ Friend Class frmInputFillParam
             LvlTempInst.intParam2 = Format_For_Storage(txtLowerTemp.Text, E_InputTypes.IT_Temp)
         End If
         ' Both temperatures are held between 0 and 200 stored units.
-        If LvlTempInst.intParam2 > 200 Then
-            LvlTempInst.intParam2 = 200
+        If LvlTempInst.intParam2 > conMaxFillTemp Then
+            LvlTempInst.intParam2 = conMaxFillTemp
         ElseIf LvlTempInst.intParam2 < 0 Then
             LvlTempInst.intParam2 = 0
         End If
@@ -95,8 +95,8 @@ Friend Class frmInputFillParam
         If F_InputValid(E_InputTypes.IT_Temp, (txtUpperTemp.Text)) Then
             LvlTempInst.intParam3 = Format_For_Storage(txtUpperTemp.Text, E_InputTypes.IT_Temp)
         End If
-        If LvlTempInst.intParam3 > 200 Then
-            LvlTempInst.intParam3 = 200
+        If LvlTempInst.intParam3 > conMaxFillTemp Then
+            LvlTempInst.intParam3 = conMaxFillTemp
         ElseIf LvlTempInst.intParam3 < 0 Then
             LvlTempInst.intParam3 = 0
         End If

@@ -50,7 +50,7 @@ Friend Class frmMachineMngr
 			frmInputName.lblDesc.Text = "Enter New Machine Name"
 			frmInputName.txtName.Text = ""
 			frmInputName.Text = "Machine Rename"
-			frmInputName.txtName.MaxLength = 16
+			frmInputName.txtName.MaxLength = conMachineNameLen
 			frmInputName.ShowDialog()
 			''Test for ESC as return from dialogue box
 			If Len(frmInputName.strName) > 0 Then
@@ -99,7 +99,7 @@ Friend Class frmMachineMngr
     End Sub
 
     Public Sub SyncUSB_AmsNetID()
-        Dim sNetID(255) As String, LineData As Object, sName As Object, strMsgTitle As String, strName As String
+        Dim sNetID(conMaxNodes) As String, LineData As Object, sName As Object, strMsgTitle As String, strName As String
         Dim bIndex As Short, strFileName As String, strMsg As String
         Dim dr As DataRow
         strMsgTitle = ""
@@ -120,7 +120,7 @@ Friend Class frmMachineMngr
         If My.Settings.NetID > 0 Then
             ' The line number in the file is the machine's NetID slot. Reading stops at end of
             ' file, and slots past it stay empty.
-            For bIndex = 0 To 255
+            For bIndex = 0 To conMaxNodes
                 If EOF(1) Then Exit For
                 LineData = LineInput(1)
                 ' The line at the slot given by My.Settings.NetID is always replaced by the PC's
@@ -173,7 +173,7 @@ Friend Class frmMachineMngr
             FileOpen(1, strFileName, OpenMode.Output)
             ' All 256 slots are always written back, so a shorter file grows to 256 lines. The
             ' file is written at once, even if the dialog is later cancelled.
-            For bIndex = 0 To 255
+            For bIndex = 0 To conMaxNodes
                 PrintLine(1, sNetID(bIndex))
             Next
             FileClose()
@@ -232,7 +232,7 @@ FileOpenError:
         frmInputName.lblDesc.Text = "Enter Host Name or IP Address"
         frmInputName.txtName.Text = ""
         frmInputName.Text = "New Machine ID"
-        frmInputName.txtName.MaxLength = 23
+        frmInputName.txtName.MaxLength = conAmsNetID_Len
         frmInputName.ShowDialog()
         ''Test for ESC as return from dialogue box
         If Len(frmInputName.strName) > 0 Then
@@ -241,7 +241,7 @@ FileOpenError:
             frmInputName.lblDesc.Text = "Enter New Machine Name"
             frmInputName.txtName.Text = ""
             frmInputName.Text = "Machine Name"
-            frmInputName.txtName.MaxLength = 16
+            frmInputName.txtName.MaxLength = conMachineNameLen
             frmInputName.ShowDialog()
             ''Test for ESC as return from dialogue box
             If Len(frmInputName.strName) > 0 Then

@@ -39,7 +39,7 @@ Public Class frmParam
         ParamFC.ChemParam(uiChemLoop).Name = ""
         ParamFC.ChemParam(uiChemLoop).Units = ""
         ' These slots have no controls on the form.
-        For uiChemLoop = 9 To 16
+        For uiChemLoop = 9 To conMaxChemicals
             ParamFC.ChemParam(uiChemLoop).Name = ""
             ParamFC.ChemParam(uiChemLoop).Units = ""
         Next
@@ -63,7 +63,7 @@ Public Class frmParam
         cb3W_Installed.Checked = ParamFC.FillParam(3).Installed
         ' The 4th water option exists only for MachineType 0. For every other type it is hidden
         ' and forced off, so a saved 4th water fill is never installed for them.
-        If stGroupHD.MachineType = 0 Then
+        If stGroupHD.MachineType = E_MACHINE_TYPES.MT_SideLoader Then
             cb4W_Installed.Visible = True
             cb4W_Installed.Checked = ParamFC.FillParam(4).Installed
         Else
@@ -221,7 +221,7 @@ Public Class frmParam
         ParamFC.FillParam(3).Installed = cb3W_Installed.Checked
         ' This must match the rule in Load. Otherwise a hidden 4th water setting could be saved as
         ' installed.
-        If stGroupHD.MachineType = 0 Then
+        If stGroupHD.MachineType = E_MACHINE_TYPES.MT_SideLoader Then
             ParamFC.FillParam(4).Installed = cb4W_Installed.Checked
         Else
             ParamFC.FillParam(4).Installed = False

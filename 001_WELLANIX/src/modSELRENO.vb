@@ -521,7 +521,7 @@ End Function
    Public Function ShiftInst(ByVal nShiftAmt As Short, ByVal nCurrInst As UInt16, ByRef Formula() As modSELRENO_CW.ST_Formula) As Boolean
       Dim Loop1 As Short
 
-      If nShiftAmt >= 255 Or nCurrInst < 1 Or nCurrInst > 255 Then
+      If nShiftAmt >= conMaxInst Or nCurrInst < 1 Or nCurrInst > conMaxInst Then
          MsgBox("Shift Inst Parameters Invalid")
 
          ' return "false" if error
@@ -538,7 +538,7 @@ End Function
 
          nFinal = nCurrInst + nShiftAmt
 
-         For Loop1 = 255 To nFinal Step -1
+         For Loop1 = conMaxInst To nFinal Step -1
             Formula(Loop1) = Formula(Loop1 - nShiftAmt)
          Next
       Else
@@ -548,20 +548,20 @@ End Function
 
          nFinal = Math.Abs(nShiftAmt)
 
-         For Loop1 = nCurrInst To 255
+         For Loop1 = nCurrInst To conMaxInst
             ' eInst of 1 or less, or 18 or more, marks the end of a formula; CheckForEOF and the
             ' save routines use the same test. The pull stops at the first such source line and
             ' writes INST_EOF in its place.
-            If Loop1 <= 255 - nFinal AndAlso (Formula(Loop1 + nFinal).eInst <= 1 Or Formula(Loop1 + nFinal).eInst >= 18) Then
+            If Loop1 <= conMaxInst - nFinal AndAlso (Formula(Loop1 + nFinal).eInst <= E_INSTRUCTIONS.INST_EOF Or Formula(Loop1 + nFinal).eInst >= E_INSTRUCTIONS.INST_UPPER_LIMIT) Then
                Formula(Loop1).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_EOF
                Formula(Loop1).intParam1 = 0
                Formula(Loop1).intParam2 = 0
                Formula(Loop1).intParam3 = 0
                Exit For
             Else
-               If Loop1 <= 255 - nFinal Then
+               If Loop1 <= conMaxInst - nFinal Then
                   Formula(Loop1) = Formula(Loop1 + nFinal)
-               ElseIf Loop1 > 255 - nFinal Then
+               ElseIf Loop1 > conMaxInst - nFinal Then
                   ' Lines with nothing left to pull get INST_LOWER_LIMIT and zero parameters.
                   Formula(Loop1).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_LOWER_LIMIT
                   Formula(Loop1).intParam1 = 0
@@ -578,7 +578,7 @@ End Function
    Public Function ShiftSteps(ByVal nShiftAmt As Short, ByVal nCurrStep As Byte, ByRef stFormulaProcSteps() As modSELRENO.ST_FormulaStep) As Boolean
       Dim nLoop As Short
 
-      If nShiftAmt >= 64 Or nCurrStep < 1 Or nCurrStep > 64 Then
+      If nShiftAmt >= conMaxSteps Or nCurrStep < 1 Or nCurrStep > conMaxSteps Then
          MsgBox("Shift Step Parameters Invalid")
 
          '' return "false" if error
@@ -595,7 +595,7 @@ End Function
 
          nLoop2 = nCurrStep + nShiftAmt
 
-         For nLoop = 64 To nLoop2 Step -1
+         For nLoop = conMaxSteps To nLoop2 Step -1
             stFormulaProcSteps(nLoop) = stFormulaProcSteps(nLoop - nShiftAmt)
          Next
       Else
@@ -603,11 +603,11 @@ End Function
 
          nLoop2 = Math.Abs(nShiftAmt)
 
-         For nLoop = nCurrStep To 64
+         For nLoop = nCurrStep To conMaxSteps
 
-            If nLoop <= 64 - nLoop2 Then
+            If nLoop <= conMaxSteps - nLoop2 Then
                stFormulaProcSteps(nLoop) = stFormulaProcSteps(nLoop + nLoop2)
-            ElseIf nLoop > 64 - nLoop2 Then
+            ElseIf nLoop > conMaxSteps - nLoop2 Then
                ' Empty names are not written by PutFormulaStepsDB.
                stFormulaProcSteps(nLoop).strName = ""
             End If
@@ -620,16 +620,16 @@ End Function
    Public Sub CheckForEOF(ByRef Formula() As modSELRENO_CW.ST_Formula)
       Dim Loop1 As UInt16
 
-      For Loop1 = 1 To 255
-         If Formula(Loop1).eInst <= 1 Or Formula(Loop1).eInst >= 18 Then
+      For Loop1 = 1 To conMaxInst
+         If Formula(Loop1).eInst <= E_INSTRUCTIONS.INST_EOF Or Formula(Loop1).eInst >= E_INSTRUCTIONS.INST_UPPER_LIMIT Then
             Formula(Loop1).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_EOF
             ' a 254 and 255 line problem
             Exit For
          End If
       Next
 
-      If Loop1 >= 255 Then
-         Formula(255).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_EOF
+      If Loop1 >= conMaxInst Then
+         Formula(conMaxInst).eInst = modSELRENO_CW.E_INSTRUCTIONS.INST_EOF
       End If
    End Sub
    ''' <summary>
@@ -710,14 +710,14 @@ End Function
       da.Fill(ds)
 
       ' fill exists down to 1st null
-      ReDim eInsts(255)
+      ReDim eInsts(conMaxInst)
       frmMenu.status.Text = "Loading " & IIf(eEO = EnumEditOptions.EO_Formulas, "Formulas ", "Processes ") & " from Database"
       frmMenu.Update()
 
       For Each dr In ds.Rows
 
          ' Line values outside 1..255 are dropped, keeping bytIndex in range.
-         If dr("Line") > 0 And dr("Line") <= 255 Then
+         If dr("Line") > 0 And dr("Line") <= conMaxInst Then
             bytIndex = dr("Line")
             eInsts(bytIndex).eInst = dr("Instruction")
             eInsts(bytIndex).intParam1 = dr("Param1")
@@ -765,7 +765,7 @@ End Function
 
       daFormula.InsertCommand = cdFormula.GetInsertCommand
       ' Thru the lines
-      For bytIndex = 0 To 254
+      For bytIndex = 0 To conMaxInst - 1
          dr = dsFormula.NewRow
          dr.Item("GroupID") = bytGroupID
          dr(strType) = bytID
@@ -776,7 +776,7 @@ End Function
          dr.Item("Param3") = Formula(bytIndex + 1).intParam3
          dsFormula.Rows.Add(dr)
          ' see if we should make an END instruction
-         If Formula(bytIndex + 1).eInst <= 1 Or Formula(bytIndex + 1).eInst >= 18 Then Exit For
+         If Formula(bytIndex + 1).eInst <= E_INSTRUCTIONS.INST_EOF Or Formula(bytIndex + 1).eInst >= E_INSTRUCTIONS.INST_UPPER_LIMIT Then Exit For
       Next
 
       ' write back to database
@@ -1000,7 +1000,7 @@ End Function
             frmMenu.Update()
 
             ' thru the Formulas lines
-            For bytIndex = 0 To 254
+            For bytIndex = 0 To conMaxInst - 1
                dr = dsFormula.NewRow
                dr.Item("GroupID") = bytGroupID
                dr(strSQLType) = bytThruForms
@@ -1011,7 +1011,7 @@ End Function
                dr.Item("Param3") = arrStFormulas(bytThruForms, bytIndex + 1).intParam3
                dsFormula.Rows.Add(dr)
                ' see if we should make an END instruction
-               If arrStFormulas(bytThruForms, bytIndex + 1).eInst <= 1 Or arrStFormulas(bytThruForms, bytIndex + 1).eInst >= 18 Then Exit For
+               If arrStFormulas(bytThruForms, bytIndex + 1).eInst <= E_INSTRUCTIONS.INST_EOF Or arrStFormulas(bytThruForms, bytIndex + 1).eInst >= E_INSTRUCTIONS.INST_UPPER_LIMIT Then Exit For
             Next
          Next
 
@@ -1034,7 +1034,7 @@ End Function
    End Function
    Public Function arrFormulaDiff(ByVal arr1() As modSELRENO_CW.ST_Formula, ByVal arr2() As modSELRENO_CW.ST_Formula)
       Dim bytIndex As Int16
-      For bytIndex = 1 To 255
+      For bytIndex = 1 To conMaxInst
          If arr1(bytIndex).eInst <> arr2(bytIndex).eInst Or arr1(bytIndex).intParam1 <> arr2(bytIndex).intParam1 _
             Or arr1(bytIndex).intParam2 <> arr2(bytIndex).intParam2 Or arr1(bytIndex).intParam3 <> arr2(bytIndex).intParam3 Then
             Return True
@@ -1052,7 +1052,7 @@ End Function
       Dim bytX As Byte
 
       ' thru the strings
-      For bytX = 1 To 64
+      For bytX = 1 To conMaxSteps
          ' in quality
          If Steps(bytX).strName <> Steps_Mem(bytX).strName Then Return True
       Next bytX

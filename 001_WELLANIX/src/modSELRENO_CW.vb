@@ -253,7 +253,7 @@ L0:
 
         da.SelectCommand = New SQLiteCommand _
           ("
-          CREATE TABLE FormulaHist (" & "AmsNetID national character(" & CByte(23) & ") NOT NULL," & "
+          CREATE TABLE FormulaHist (" & "AmsNetID national character(" & conAmsNetID_Len & ") NOT NULL," & "
           FormulaID TinyInt NOT NULL, TimeStamp DateTime NOT NULL,
           Description SmallInt NOT NULL, Bags TinyInt NOT NULL,
           PRIMARY KEY (AmsNetID, FormulaID, TimeStamp))", cnSQLite)

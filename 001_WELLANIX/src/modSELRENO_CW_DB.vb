@@ -190,7 +190,7 @@ Partial Module modSELRENO_CW
             ' Chemicals are 1-based, so ChemParam(0) is never saved. Progress example: with the
             ' range 50 to 85, i = 8 gives 35 * 8 / 16 + 50 = 67.5, which CInt rounds to 68. i = 16
             ' reaches 85.
-            For i = 1 To 16
+            For i = 1 To conMaxChemicals
                 drFC = dtFunc.NewRow()
 
                 drFC.Item("GroupID") = bytGroupID
@@ -204,7 +204,7 @@ Partial Module modSELRENO_CW
                 dtFunc.Rows.Add(drFC)
 
                 'progress bar only updates for every 16th the bar size
-                frmMenu.progressBarStrip.Value = CInt((frmMenu.progressBarStrip.Maximum - frmMenu.progressBarStrip.Minimum) * i / 16 + frmMenu.progressBarStrip.Minimum)
+                frmMenu.progressBarStrip.Value = CInt((frmMenu.progressBarStrip.Maximum - frmMenu.progressBarStrip.Minimum) * i / conMaxChemicals + frmMenu.progressBarStrip.Minimum)
             Next i
 
             daSendFC.Update(dtFunc)
@@ -272,7 +272,7 @@ Partial Module modSELRENO_CW
 
             ' Fill IDs run from 1 to 4, so FillParam(0) is not saved. With the range 85 to 95, i =
             ' 1 gives 87.5, which rounds to 88, and i = 3 gives 92.5, which rounds to the even 92.
-            For i = 1 To 4
+            For i = 1 To conMaxFillParams
                 drFC = dtFunc.NewRow()
 
                 drFC.Item("GroupID") = bytGroupID
@@ -359,7 +359,7 @@ Partial Module modSELRENO_CW
             End With
 
 
-            For i = 1 To 2
+            For i = 1 To conMaxDrainParams
                 drFC = dtFunc.NewRow()
 
                 drFC.Item("GroupID") = bytGroupID
@@ -406,9 +406,9 @@ Partial Module modSELRENO_CW
     Public Function CreateFormulasAsFiles(ByVal eEO As EnumEditOptions, ByRef strXferInfo As String, ByVal FilePath As String) As Boolean
         ' VB bounds are inclusive, giving 129 headers (0 to 128), 129 x 256 steps and 129 x 65
         ' step names.
-        Dim Formulas(128) As ST_FormulaHD
-        Dim Formula(128, 255) As ST_Formula
-        Dim FormulaStep(128, 64) As ST_FormulaStep
+        Dim Formulas(conMaxFormulas) As ST_FormulaHD
+        Dim Formula(conMaxFormulas, conMaxInst) As ST_Formula
+        Dim FormulaStep(conMaxFormulas, conMaxSteps) As ST_FormulaStep
         Dim strFileName As String
         Dim bytGroupID As Byte
         Dim bytSiteID As Byte
@@ -448,7 +448,7 @@ Partial Module modSELRENO_CW
                 ' Only Maximum is reset here, and Minimum stays wherever an earlier stage left it.
                 ' Value is later set to the formula ID (0 to 128), which must lie within
                 ' Minimum..Maximum or the assignment throws into the Catch below.
-                frmMenu.progressBarStrip.Maximum = 128
+                frmMenu.progressBarStrip.Maximum = conMaxFormulas
 
                 ' WriteLine(String, Object) treats the text as a composite format string. There is
                 ' no placeholder in it, so the Chr(0) argument is never written and each call adds
@@ -463,12 +463,12 @@ Partial Module modSELRENO_CW
 
                 'Next create the process and formula List that is seen by the operator
                 '   for this, need to do the steps last
-                For bytFormulaID As Byte = 0 To 128
+                For bytFormulaID As Byte = 0 To conMaxFormulas
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & "<Group ID=""[" & bytFormulaID & "]"">", Chr(0))
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Name"" DataType=""STRING"" Value=""" & System.Web.HttpUtility.HtmlEncode(Formulas(bytFormulaID).strName) & """ />")
                     m_streamWriter.WriteLine("" & vbTab & vbTab & vbTab & vbTab & "<Group ID=""StepName"">", Chr(0))
 
-                    For intFormulaStepID As Byte = 0 To 64
+                    For intFormulaStepID As Byte = 0 To conMaxSteps
                         ' CType of a String to Char() builds a new array the length of the encoded
                         ' name, so the 31-element StepName above neither limits nor pads it.
                         ' HtmlEncode escapes quotes, ampersands and angle brackets so the text
@@ -513,7 +513,7 @@ Partial Module modSELRENO_CW
                     ' and with no header. 129 formulas times 256 steps gives 33,024 records, in
                     ' formula-then-step order. The counter is UInt16 because the loop has to step
                     ' it to 256 to finish, and a Byte cannot hold 256.
-                    For bytFormulaStepID As UInt16 = 0 To 255
+                    For bytFormulaStepID As UInt16 = 0 To conMaxInst
                         binWriter.Write(CInt(LimitInst(Formula(bytFormulaID, bytFormulaStepID).eInst)))
                         binWriter.Write(Formula(bytFormulaID, bytFormulaStepID).intParam1)
                         binWriter.Write(Formula(bytFormulaID, bytFormulaStepID).intParam2)

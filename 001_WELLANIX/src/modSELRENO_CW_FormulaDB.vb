@@ -148,7 +148,7 @@ Partial Module modSELRENO_CW
 
         daSQLite.SelectCommand = New SQLite.SQLiteCommand("
           CREATE TABLE FormulaSteps (GroupID TinyInt NOT NULL,
-          Formula TinyInt NOT NULL, Step TINYINT NOT NULL, Name national character(" & CByte(30) & ") NOT NULL,
+          Formula TinyInt NOT NULL, Step TINYINT NOT NULL, Name national character(" & conFormulaNameLen & ") NOT NULL,
           PRIMARY KEY (GroupID, Formula, Step),
           FOREIGN KEY (GroupID, Formula) REFERENCES FormulaHD (GroupID, Formula) ON DELETE CASCADE ON UPDATE CASCADE)
           ", cnSQLite)
@@ -168,7 +168,7 @@ Partial Module modSELRENO_CW
         ' CREATE PROCESS HEADER TABLE
         daSQLite.SelectCommand = New SQLite.SQLiteCommand("
           CREATE TABLE ProcessHD (GroupID TinyInt NOT NULL,
-          Process TinyInt NOT NULL, Name national character(" & CByte(30) & ") NOT NULL,
+          Process TinyInt NOT NULL, Name national character(" & conFormulaNameLen & ") NOT NULL,
           MaxCleanWeight INTEGER NOT NULL, DryerFormula TinyInt NOT NULL, Notes TEXT NOT NULL, TimeStamp DATETIME NOT NULL,
           WetOutRatio REAL NOT NULL, SoilFactor REAL NOT NULL, ExtractedWaterRetention REAL NOT NULL,
           PRIMARY KEY (GroupID, Process),
@@ -209,7 +209,7 @@ Partial Module modSELRENO_CW
 
         daSQLite.SelectCommand = New SQLite.SQLiteCommand("
           CREATE TABLE ProcessSteps (GroupID TinyInt NOT NULL,
-          Process TinyInt NOT NULL, Step TINYINT NOT NULL, Name national character(" & CByte(30) & ") NOT NULL,
+          Process TinyInt NOT NULL, Step TINYINT NOT NULL, Name national character(" & conFormulaNameLen & ") NOT NULL,
           PRIMARY KEY (GroupID, Process, Step),
           FOREIGN KEY (GroupID, Process) REFERENCES ProcessHD (GroupID, Process) ON DELETE CASCADE ON UPDATE CASCADE)", cnSQLite)
         ExecuteSQL(daSQLite)
@@ -229,7 +229,7 @@ Partial Module modSELRENO_CW
         ' This gives 129 slots, 0 to 128, indexed directly by ID; for example, formula 5 goes to
         ' stFormulaHDs(5). Slot 0 and IDs with no row keep default values, with Nothing for the
         ' strings.
-        Dim stFormulaHDs(128) As ST_FormulaHD
+        Dim stFormulaHDs(conMaxFormulas) As ST_FormulaHD
 
         Dim strType As String
 
@@ -252,7 +252,7 @@ Partial Module modSELRENO_CW
         For Each drSlave In dt.Rows
             ' The range check keeps the index inside the array and the Byte assignment from
             ' overflowing. Rows with ID 0 or above 128 are skipped.
-            If drSlave(strType) > 0 And drSlave(strType) <= CByte(128) Then
+            If drSlave(strType) > 0 And drSlave(strType) <= conMaxFormulas Then
                 bytFoProID = drSlave(strType)   ' READ FORMULA OR PROCESS ID NUMBER
                 stFormulaHDs(bytFoProID).strName = drSlave("Name")
                 stFormulaHDs(bytFoProID).MaxCleanWeight = drSlave("MaxCleanWeight")
@@ -280,7 +280,7 @@ Partial Module modSELRENO_CW
         Dim da As New SQLite.SQLiteDataAdapter
         Dim drSlave As DataRow
         Dim strSQL As String
-        Dim stFormulas(128, 255) As ST_Formula
+        Dim stFormulas(conMaxFormulas, conMaxInst) As ST_Formula
         Dim bytFoProID As Byte
         Dim bytLine As Byte
 
@@ -301,9 +301,9 @@ Partial Module modSELRENO_CW
         frmMenu.Update()
 
         For Each drSlave In dt.Rows
-            If drSlave(strType) > 0 And drSlave(strType) <= CByte(128) Then
+            If drSlave(strType) > 0 And drSlave(strType) <= conMaxFormulas Then
                 bytFoProID = drSlave(strType)
-                If drSlave("Line") > 0 And drSlave("Line") <= CByte(255) Then
+                If drSlave("Line") > 0 And drSlave("Line") <= conMaxInst Then
                     bytLine = drSlave("Line")
                     stFormulas(bytFoProID, bytLine).eInst = drSlave("Instruction")
                     stFormulas(bytFoProID, bytLine).intParam1 = drSlave("Param1")
@@ -328,7 +328,7 @@ Partial Module modSELRENO_CW
         Dim da As New SQLite.SQLiteDataAdapter
         ' There are 129 x 65 entries, indexed by ID and step 0 to 64. Step 0 and steps above 64
         ' are never filled.
-        Dim stSteps(128, 64) As ST_FormulaStep
+        Dim stSteps(conMaxFormulas, conMaxSteps) As ST_FormulaStep
         Dim strSQL As String
         Dim bytFoProID As Byte
         Dim drSlave As DataRow
@@ -354,11 +354,11 @@ Partial Module modSELRENO_CW
 
         ' READ STEP NAMES FOR ALL FORMULAS OR PROCESSES
         For Each drSlave In dt.Rows
-            If drSlave(strType) > 0 And drSlave(strType) <= CByte(128) Then
+            If drSlave(strType) > 0 And drSlave(strType) <= conMaxFormulas Then
                 bytFoProID = drSlave(strType)
                 ' Steps outside 1 to 64 are skipped so the index stays within the array and the
                 ' Byte.
-                If drSlave("Step") > 0 And drSlave("Step") <= CByte(64) Then
+                If drSlave("Step") > 0 And drSlave("Step") <= conMaxSteps Then
                     bytStep = drSlave("Step")
                     stSteps(bytFoProID, bytStep).strName = drSlave("Name")
                 End If

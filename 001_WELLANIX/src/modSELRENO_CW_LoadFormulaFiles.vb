@@ -8,7 +8,7 @@ Partial Module modSELRENO_CW
         ' Upper bounds are inclusive, so this holds 129 formulas of 256 steps, and the file must
         ' hold 129 * 256 * 12 = 396,288 bytes. A shorter file makes a read below throw, and the
         ' load fails with the error's message.
-        Dim Formula(128, 255) As ST_Formula
+        Dim Formula(conMaxFormulas, conMaxInst) As ST_Formula
         Dim strData As String, bytFormula As Byte, bytStep As UInt16
         Dim FileStream As System.IO.FileStream, BinaryReader As System.IO.BinaryReader
         Dim strFilePath As String, strNotes As String, strFile As String
@@ -16,7 +16,7 @@ Partial Module modSELRENO_CW
 
         With frmMenu.progressBarStrip
             .Minimum = 0
-            .Maximum = 128
+            .Maximum = conMaxFormulas
             .Value = .Minimum
         End With
 
@@ -43,9 +43,9 @@ Partial Module modSELRENO_CW
         ' The read order (formula, then step, then field) must match the file layout exactly,
         ' since records carry no index.
         Try
-            For bytFormula = 0 To 128
+            For bytFormula = 0 To conMaxFormulas
                 frmMenu.progressBarStrip.Value = bytFormula
-                For bytStep = 0 To 255
+                For bytStep = 0 To conMaxInst
                     Formula(bytFormula, bytStep).eInst = BinaryReader.ReadInt32
                     Formula(bytFormula, bytStep).intParam1 = BinaryReader.ReadUInt16
                     Formula(bytFormula, bytStep).intParam2 = BinaryReader.ReadUInt16
@@ -87,8 +87,8 @@ Partial Module modSELRENO_CW
         End Try
 
         Dim bytFormula As Byte
-        Dim FormulaHD(128) As ST_FormulaHD
-        Dim [Step](128, 64) As modSELRENO.ST_FormulaStep
+        Dim FormulaHD(conMaxFormulas) As ST_FormulaHD
+        Dim [Step](conMaxFormulas, conMaxSteps) As modSELRENO.ST_FormulaStep
         Dim strData As String
         Dim bytStep As Byte
         Dim dtTimeStamp As Date = New Date(1970, 1, 1, 0, 0, 0, 0, System.DateTimeKind.Utc)
@@ -114,13 +114,13 @@ Partial Module modSELRENO_CW
                     bytFormula = Convert.ToByte(strData)
                 End If
                 ' The index is bounded to 0..128, the upper index of FormulaHD.
-                bytFormula = LimitByte(0, bytFormula, 128)
+                bytFormula = LimitByte(0, bytFormula, conMaxFormulas)
 
                 frmMenu.status.Text = "Parsing Formula Header XML File, Formula: " & bytFormula
                 frmMenu.Update()
                 With frmMenu.progressBarStrip
                     .Minimum = 0
-                    .Maximum = 128
+                    .Maximum = conMaxFormulas
                     .Value = bytFormula
                 End With
 
@@ -147,7 +147,7 @@ Partial Module modSELRENO_CW
                                 bytStep = Convert.ToByte(strData)
                                 ' Only step names 0..64 fit [Step], although the binary holds 256
                                 ' steps, so names of later steps are skipped.
-                                If bytStep <= 64 Then [Step](bytFormula, bytStep).strName = xmlReader.GetAttribute(2)
+                                If bytStep <= conMaxSteps Then [Step](bytFormula, bytStep).strName = xmlReader.GetAttribute(2)
                             End If
                         End If
                         xmlReader.Read()

@@ -29,9 +29,9 @@ Partial Module modSELRENO_CW
 
         ' Upper bounds are inclusive: 17 chemical slots (0 to 16), 5 fill slots (0 to 4) and 3
         ' drain slots (0 to 2). Settings the file does not supply keep the structure's defaults.
-        ReDim structFC_Param.ChemParam(16)
-        ReDim structFC_Param.FillParam(4)
-        ReDim structFC_Param.DrainParam(2)
+        ReDim structFC_Param.ChemParam(conMaxChemicals)
+        ReDim structFC_Param.FillParam(conMaxFillParams)
+        ReDim structFC_Param.DrainParam(conMaxDrainParams)
 
         Try
             ' With XmlResolver set to Nothing, no external DTD or entity is fetched while the file
@@ -141,7 +141,7 @@ Partial Module modSELRENO_CW
 
                                 strInput = XMLReader.GetAttribute(0)
                                 strInput = Mid(strInput, 2, Len(strInput) - 2)
-                                bytChemSlot = LimitByte(0, Convert.ToByte(strInput), 16)
+                                bytChemSlot = LimitByte(0, Convert.ToByte(strInput), conMaxChemicals)
 
                                 Do While XMLReader.EOF = False
 
@@ -205,7 +205,7 @@ Partial Module modSELRENO_CW
 
                                 strInput = XMLReader.GetAttribute(0)
                                 strInput = Mid(strInput, 2, Len(strInput) - 2)
-                                bytFillSlot = LimitByte(0, Convert.ToByte(strInput), 4)
+                                bytFillSlot = LimitByte(0, Convert.ToByte(strInput), conMaxFillParams)
 
                                 Do While XMLReader.EOF = False
 
@@ -255,7 +255,7 @@ Partial Module modSELRENO_CW
 
                                 strInput = XMLReader.GetAttribute(0)
                                 strInput = Mid(strInput, 2, Len(strInput) - 2)
-                                bytDrainSlot = LimitByte(0, Convert.ToByte(strInput), 2)
+                                bytDrainSlot = LimitByte(0, Convert.ToByte(strInput), conMaxDrainParams)
 
                                 Do While XMLReader.EOF = False
 

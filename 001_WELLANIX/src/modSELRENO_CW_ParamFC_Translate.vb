@@ -13,9 +13,9 @@ Partial Module modSELRENO_CW
         GetParamFC_DB = New ST_ParamFC
         ' ReDim gives indexes 0 to 16, 0 to 4 and 0 to 2. The database IDs are used directly as
         ' indexes, so slot 0 of each array is never filled.
-        ReDim GetParamFC_DB.ChemParam(16)    'routine used to read Control Parameter Data Base and convert into structure(s)
-        ReDim GetParamFC_DB.FillParam(4)
-        ReDim GetParamFC_DB.DrainParam(2)
+        ReDim GetParamFC_DB.ChemParam(conMaxChemicals)    'routine used to read Control Parameter Data Base and convert into structure(s)
+        ReDim GetParamFC_DB.FillParam(conMaxFillParams)
+        ReDim GetParamFC_DB.DrainParam(conMaxDrainParams)
         Dim strSQL As String
         Dim dtParam_FC As New DataTable 'define what table (object) is
         Dim daParamFC As New SQLiteDataAdapter  'define what table (obj) is used to write to DB
@@ -103,7 +103,7 @@ Partial Module modSELRENO_CW
         For Each rowParamChem In dtChemPar.Rows
             ' IDs outside 1 to 16 are skipped, which keeps the index inside the array. If a ChemID
             ' appears twice, the later row overwrites the earlier one.
-            If rowParamChem.Item("ChemID") > 0 And rowParamChem.Item("ChemID") <= 16 Then
+            If rowParamChem.Item("ChemID") > 0 And rowParamChem.Item("ChemID") <= conMaxChemicals Then
                 bytChemID = rowParamChem.Item("ChemID")
                 GetParamFC_DB.ChemParam(bytChemID).Installed = rowParamChem.Item("Installed")
                 GetParamFC_DB.ChemParam(bytChemID).Name = rowParamChem.Item("Name")
@@ -130,7 +130,7 @@ Partial Module modSELRENO_CW
 
         For Each drFillPar In dtFillPar.Rows     '28mar18  change to frill dr from old chem rowParamChem)
             ' Same rule as for chemicals: only FillID 1 to 4 is used, and a later duplicate wins.
-            If drFillPar.Item("FillID") > 0 And drFillPar.Item("FillID") <= 4 Then
+            If drFillPar.Item("FillID") > 0 And drFillPar.Item("FillID") <= conMaxFillParams Then
                 bytFillID = drFillPar.Item("FillID")   '28mar18   change to frill dr
 
                 GetParamFC_DB.FillParam(bytFillID).Installed = drFillPar.Item("Installed")
@@ -156,7 +156,7 @@ Partial Module modSELRENO_CW
         For Each drDrainPar In dtDrainPar.Rows
             ' Only DrainID 1 and 2 are used. TranslateInst reads DrainParam(1) as the waste drain
             ' and DrainParam(2) as the 2nd drain.
-            If drDrainPar.Item("DrainID") > 0 And drDrainPar.Item("DrainID") <= 2 Then
+            If drDrainPar.Item("DrainID") > 0 And drDrainPar.Item("DrainID") <= conMaxDrainParams Then
                 Dim bytDrain As Byte = drDrainPar.Item("DrainID")
                 GetParamFC_DB.DrainParam(bytDrain).Installed = drDrainPar.Item("Installed")
             End If
@@ -205,10 +205,10 @@ Partial Module modSELRENO_CW
         ' the header table must keep a primary key or this call throws.
         da.UpdateCommand = cbDA.GetUpdateCommand()
         frmMenu.progressBarStrip.Minimum = 0
-        frmMenu.progressBarStrip.Maximum = 128
+        frmMenu.progressBarStrip.Maximum = conMaxFormulas
         frmMenu.progressBarStrip.Value = frmMenu.progressBarStrip.Minimum
 
-        For bytIndex = 1 To 128
+        For bytIndex = 1 To conMaxFormulas
             ' Repaint on each slot for the same reason, so the progress bar moves while the loop
             ' runs.
             frmMenu.progressBarStrip.Value = bytIndex
@@ -345,7 +345,7 @@ Partial Module modSELRENO_CW
             Case E_INSTRUCTIONS.INST_CHEM
                 ' intParam2 is the chemical ID and must be 1 to 16 to index ChemParam. intParam1
                 ' picks the dispense mode.
-                If stFormula.intParam2 > 0 And stFormula.intParam2 <= 16 Then
+                If stFormula.intParam2 > 0 And stFormula.intParam2 <= conMaxChemicals Then
                     strTranslated = "  Add "
                     Select Case stFormula.intParam1
                         Case 0 'dispense by Time
@@ -365,7 +365,7 @@ Partial Module modSELRENO_CW
                 Else
                     strTranslated = "  *Invalid Chemical ID*"
                 End If
-                If stFormula.intParam2 <= 16 Then
+                If stFormula.intParam2 <= conMaxChemicals Then
                     strTranslated &= stParamFC.ChemParam(stFormula.intParam2).Units
                 End If
                 strTranslated &= ")"
@@ -432,7 +432,7 @@ Partial Module modSELRENO_CW
                 strTranslated = "*Action "
                 '<<<22feb18   make it a simple name, add "action" when referencing it <<<<<<<<<<<<<<<
                 'getting rid of cup symbols...makes it easier to read???
-                If stFormula.intParam1 <= 128 Then
+                If stFormula.intParam1 <= conMaxFormulas Then
                     strTranslated &= arrFormName(stFormula.intParam1).strName
                 Else
                     strTranslated &= "Invalid"

@@ -66,7 +66,7 @@ Partial Module modSELRENO_CW
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Group ID=""ChemParam"">")
                 ' Writes exactly 17 chemical entries, indexes 0 to 16. If ChemParam holds fewer,
                 ' the index error is caught below and the whole export is reported as failed.
-                For i = 0 To 16
+                For i = 0 To conMaxChemicals
                     ' Group IDs such as "[3]" carry the array index the controller places each
                     ' entry at.
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Group ID=""[" & i & "]"">")
@@ -85,7 +85,7 @@ Partial Module modSELRENO_CW
 
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Group ID=""FillParam"">")
                 ' Five fill entries, indexes 0 to 4. FillParam must hold at least that many.
-                For i = 0 To 4
+                For i = 0 To conMaxFillParams
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Group ID=""[" & i & "]"">")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Installed"" DataType=""BOOL"" Value=""" & IIf(fcParams.FillParam(i).Installed = True, "true", "false") & """ />")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""MeterInstalled"" DataType=""BOOL"" Value=""" & IIf(fcParams.FillParam(i).MeterInstalled = True, "true", "false") & """ />")
@@ -96,7 +96,7 @@ Partial Module modSELRENO_CW
 
                 sw.WriteLine(vbTab & vbTab & vbTab & "<Group ID=""DrainParam"">")
                 ' Three drain entries, indexes 0 to 2. DrainParam must hold at least that many.
-                For i = 0 To 2
+                For i = 0 To conMaxDrainParams
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "<Group ID=""[" & i & "]"">")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & vbTab & "<Property ID=""Installed"" DataType=""BOOL"" Value=""" & IIf(fcParams.DrainParam(i).Installed = True, "true", "false") & """ />")
                     sw.WriteLine(vbTab & vbTab & vbTab & vbTab & "</Group>")
@@ -189,7 +189,7 @@ Export_Errors:
     ''' so 17 comes back unchanged and 25 comes back as INST_VOC_NO_SOLVENT_EXIT.
     ''' </summary>
     Function LimitInst(ByVal eInst As E_INSTRUCTIONS) As E_INSTRUCTIONS
-        If eInst >= 18 Then
+        If eInst >= E_INSTRUCTIONS.INST_UPPER_LIMIT Then
             Return E_INSTRUCTIONS.INST_VOC_NO_SOLVENT_EXIT
         Else
             Return eInst

@@ -89,7 +89,7 @@ Partial Module modSELRENO_CW
 
     ' Structure For Formula Header Information Record
     Structure ST_FormulaHD
-        <VBFixedString(30)> Dim strName As String
+        <VBFixedString(conFormulaNameLen)> Dim strName As String
         Dim MaxCleanWeight As UInt16
         Dim FinishingData As ST_FinishingData
         <VBFixedString(255)> Dim Notes As String
@@ -215,7 +215,7 @@ Partial Module modSELRENO_CW
     End Structure
 
     Structure FormulaHD_G1_Struct
-        <VBFixedString(30)> Dim strName As String 'Formula Name
+        <VBFixedString(conFormulaNameLen)> Dim strName As String 'Formula Name
         Dim bytDummy1 As Byte
         Dim bytDummy2 As Byte
         Dim intTargetWt As UInt16  'Default Pounds Per Cycle
@@ -232,8 +232,8 @@ Partial Module modSELRENO_CW
         ' Index 0 of each dimension is left unused. Formulas run 1-128 and instructions 1-255,
         ' matching the limit in IncInst. Columns past the last written instruction keep eInst 0,
         ' INST_LOWER_LIMIT.
-        Dim stFormula(128, 255) As ST_Formula
-        Dim stFormulaHD(128) As ST_FormulaHD
+        Dim stFormula(conMaxFormulas, conMaxInst) As ST_Formula
+        Dim stFormulaHD(conMaxFormulas) As ST_FormulaHD
 
         Dim intRow As UInt16, intCol As UInt16, uintMask As UInt16
         Dim bytLoopCnt As Byte, bytRow As Byte, bytCol As Byte
@@ -241,8 +241,8 @@ Partial Module modSELRENO_CW
         Dim stParamFC_G1 As ST_FC_SETUPS_G1
 
         ' Each old formula holds 64 steps, indexed 1-64.
-        Dim stFormulaG1(128, 64) As FormulaG1_Struct
-        Dim stFormulaHD_G1(128) As FormulaHD_G1_Struct
+        Dim stFormulaG1(conMaxFormulas, conNUM_STEPS_G1) As FormulaG1_Struct
+        Dim stFormulaHD_G1(conMaxFormulas) As FormulaHD_G1_Struct
         Dim strFileName As String
         Dim reader As BinaryReader = Nothing
 
@@ -263,8 +263,8 @@ Partial Module modSELRENO_CW
             ' Each step is 16 bytes, five little-endian Int16 values then six bytes, stored
             ' formula by formula. The read order must match the file exactly or every later step
             ' shifts.
-            For bytRow = 1 To 128
-                For bytCol = 1 To 64
+            For bytRow = 1 To conMaxFormulas
+                For bytCol = 1 To conNUM_STEPS_G1
                     stFormulaG1(bytRow, bytCol).intLevel = reader.ReadInt16     '= Water Level
                     stFormulaG1(bytRow, bytCol).intTemp = reader.ReadInt16      '= Water Temp
                     stFormulaG1(bytRow, bytCol).intTime = reader.ReadInt16      '= Cycle Time Stored In 10ths Of Secs
@@ -390,12 +390,12 @@ Partial Module modSELRENO_CW
                         stFormula(intRow, intCol).eInst = E_INSTRUCTIONS.INST_STEP_DRAIN
                         ' Bit 4 gives drain type 1 (DT_WASTE) and bit 6 gives type 2 (DT_2ND).
                         ' With both set the step gets two drain instructions, waste first.
-                        stFormula(intRow, intCol).intParam1 = 1
+                        stFormula(intRow, intCol).intParam1 = E_DRAIN_TYPES.DT_WASTE
                     End If
                     If bolTestBits(6) Then                     'Parse Bit 6
                         If IncInst(intCol) = False Then Exit Do
                         stFormula(intRow, intCol).eInst = E_INSTRUCTIONS.INST_STEP_DRAIN
-                        stFormula(intRow, intCol).intParam1 = 2
+                        stFormula(intRow, intCol).intParam1 = E_DRAIN_TYPES.DT_2ND
                     End If
                 End If
 
@@ -644,7 +644,7 @@ Partial Module modSELRENO_CW
                 ' After step 64 the loop ends even if no step ended the formula; such a formula
                 ' gets no INST_EOF.
                 bytLoopCnt = bytLoopCnt + 1
-            Loop Until bytLoopCnt = 65
+            Loop Until bytLoopCnt = conNUM_STEPS_G1 + 1
             stFormulaHD(intRow).strName = stFormulaHD_G1(intRow).strName
             stFormulaHD(intRow).MaxCleanWeight = stFormulaHD_G1(intRow).intTargetWt
             ' Only a formula whose first instruction is past INST_EOF gets the current time; an
@@ -652,7 +652,7 @@ Partial Module modSELRENO_CW
             If stFormula(intRow, 1).eInst > E_INSTRUCTIONS.INST_EOF Then stFormulaHD(intRow).TimeStamp = Now()
             stFormulaHD(intRow).Notes = ""
             intRow = intRow + 1
-        Loop Until intRow = 129
+        Loop Until intRow = conMaxFormulas + 1
 
         ' Headers are saved first and regardless of the formula save. Only the result of
         ' PutFormulasDB decides whether the transfer note is added.
@@ -667,11 +667,11 @@ Partial Module modSELRENO_CW
 
     ' Function To Check Instruction Index before Incrrementing Pointer.
     Function IncInst(ByRef InstIdx As UInt16) As Boolean
-        ' &HFF caps the index at 255, the top column of stFormula(128, 255), so it never runs past
-        ' the array. Column 0 is never written because the index is raised before each use. On
+        ' conMaxInst caps the index at 255, the top column of stFormula(128, 255), so it never runs
+        ' past the array. Column 0 is never written because the index is raised before each use. On
         ' False the caller leaves the step loop, so the rest of that formula, including any
         ' INST_EOF, is not written.
-        If InstIdx < &HFF Then
+        If InstIdx < conMaxInst Then
             InstIdx += 1
             Return True
         Else
